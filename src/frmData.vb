@@ -106,7 +106,7 @@ Friend Class frmData
         Me.Left = (Screen.PrimaryScreen.Bounds.Width - Me.Width) / 2
 	End Sub
 	
-	Private Sub Run_mode()
+	Friend Sub Run_mode()
         If serie Then
             Try
                 com.Write("R")

@@ -21,15 +21,14 @@ Partial Friend Class frmMain
 
     ' miembros de la clase
 
-    Private saltoX, salto_pos, salto_celula, salto_temp, _
-        escalaX, escala_pos, escala_celula, ay, escala_temp, zoom As Single
+    Private saltoX As Single
 
     Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ChDir(CurDir())
         appdir = CurDir()
         ' Timer counts seconds since midnight. Starting at Timer + 1 means the 0.4 s check in
         ' BotonPulsado rejects presses for about 1.4 s after loading.
-        ultimo_ensayo = Timer + 1
+        ultimo_ensayo = DateAndTime.Timer + 1
         '------------------------------------
         cargando = True
         '------------------------------------
@@ -371,8 +370,8 @@ Partial Friend Class frmMain
         Dim ex As Exception
 
         'autorepeticion con el raton
-        If Timer < ultimo_ensayo + 0.4 Then Exit Sub
-        ultimo_ensayo = Timer
+        If DateAndTime.Timer < ultimo_ensayo + 0.4 Then Exit Sub
+        ultimo_ensayo = DateAndTime.Timer
         'si no esta conectado el dispositivo avisar
         If Not conectado And Not af Then
             'saca un mensaje para que elijas si iniciar o no
@@ -412,7 +411,7 @@ Partial Friend Class frmMain
             vueltas = 0
             SiguienteNombre()
             ' Restarts the debounce from the moment the run actually begins.
-            ultimo_ensayo = Timer
+            ultimo_ensayo = DateAndTime.Timer
 
             'mensaje indicando que esta corriendo
             estado.Panels(2).Text = msg(96)

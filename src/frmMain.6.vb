@@ -6,6 +6,8 @@ Partial Friend Class frmMain
 
     Private n As Integer
     Private r As Integer
+    Private u As Integer
+    Private q As Integer
 
     ''' <summary>
     ''' Builds the text header for the row at num_ensayo, one "key=value" line per test parameter,
