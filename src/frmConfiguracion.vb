@@ -277,7 +277,8 @@ Friend Class frmConfiguracion
                 cmbKi.SelectedIndex = dato
                 cmbKi.Enabled = True
             Case "T"
-                cmbKp.SelectedItem = dato
+                ' The bench reports the offset step as one unsigned byte, as cmbOffset sends it.
+                cmbOffset.SelectedItem = CInt(IIf(dato > 127, dato - 256, dato))
                 cmbOffset.Enabled = True
             Case "X"
                 txtDientes.Text = CStr(dato)

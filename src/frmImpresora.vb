@@ -342,7 +342,7 @@ Friend Class frmImpresora
 
         currentY += salto
 
-        speed = grd.Rows(i).Cells("vmax").Value
+        speed = grd.Rows(i).Cells("Vmax").Value
         force_ten = grd.Rows(i).Cells("Ften").Value
         force_comp = grd.Rows(i).Cells("Fcom").Value
         multi = grd.Rows(i).Cells("multi").Value

@@ -204,6 +204,7 @@ Partial Friend Class frmMain
     End Sub
     Public Sub mnBorrar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnBorrar.Click
         If total_ensayos = 0 Then Exit Sub
+        num_ensayo = grd.CurrentRow.Index
         ' DefaultButton2 makes No the default answer for the delete.
         If MsgBox(msg(49), MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Exit Sub
         On Error Resume Next
@@ -236,10 +237,10 @@ Partial Friend Class frmMain
             If .FileName = "" Then Exit Sub
             On Error GoTo 0
 
-            name = .FileName
+            name = Replace(.FileName, "/", "\")
             ' Drops the folder part of the path and keeps only the file name. For example,
-            ' C:\data\test1.SHK becomes test1.SHK, and then test1, because the extension check
-            ' ignores case.
+            ' C:\data\test1.SHK or /data/test1.SHK becomes test1.SHK, and then test1, because the
+            ' extension check ignores case.
             Do While InStr(name, "\")
                 p = InStr(name, "\")
                 name = Mid(name, p + 1)
@@ -266,9 +267,11 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
+        num_ensayo = grd.CurrentRow.Index
         ' The test collection is 1-based while num_ensayo is a 0-based grid row, so row 0 is item
         ' 1.
         ensayos.Remove(num_ensayo + 1)
+        grd.Rows.RemoveAt(num_ensayo)
         total_ensayos = total_ensayos - 1
         ' Keeps the selection inside the shortened list, moving it to the new last test.
         If num_ensayo >= total_ensayos Then
@@ -471,7 +474,7 @@ Partial Friend Class frmMain
         ' Results always go to the last row, which is the one añadirEnsayo appended when the run
         ' began.
         num_ensayo = total_ensayos - 1
-        grd("Tmax", num_ensayo).Value = redondeo(tiempo, 2)
+        grd("Time", num_ensayo).Value = redondeo(tiempo, 2)
         grd("length", num_ensayo).Value = contador
         grd("changed", num_ensayo).Value = "*"
 

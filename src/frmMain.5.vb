@@ -68,7 +68,7 @@ Partial Friend Class frmMain
         ' then only collects the per-pass peak values.
         If dibujar Then
             If grd.Rows.Count > 0 And num_ensayo >= 0 Then
-                cadena_maxspeed = grd.Item("vmax", num_ensayo).Value ' maxSpeed
+                cadena_maxspeed = grd.Item("Vmax", num_ensayo).Value ' maxSpeed
             End If
             CalcularEscalas()
         End If
@@ -193,11 +193,12 @@ Partial Friend Class frmMain
     Private Sub tmrReadCommPort_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrReadCommPort.Tick
         tmrReadCommPort.Interval = 400
 
-        Dim ch As Short, dato As Integer, byt As Byte, arr() As Byte
+        Static ch As Short, byt As Byte
+        Dim dato As Integer, arr() As Byte
         Dim dato_ As String
 
-        ' Any error ends this tick without a message. The next tick continues with whatever ah
-        ' holds.
+        ' Any error ends this tick without a message. The next tick continues with whatever ah, ch
+        ' and byt hold.
         Try
             com.Timeout = 1
             While com.Read(1) <> -1
@@ -283,10 +284,11 @@ Partial Friend Class frmMain
         End If
         ch_raw(ch) = dato
         If ch = 1 Then
-            load_cell_raw_filtered(0) = dato
-            For i As Integer = 1 To UBound(load_cell_raw_filtered)
+            ' The older readings move up one place before the newest goes in at 0.
+            For i As Integer = UBound(load_cell_raw_filtered) To 1 Step -1
                 load_cell_raw_filtered(i) = load_cell_raw_filtered(i - 1)
             Next i
+            load_cell_raw_filtered(0) = dato
         End If
         Dim valor As Double
         Select Case ch
@@ -554,8 +556,9 @@ Partial Friend Class frmMain
         Dim j As Short
         ' An empty list returns without redrawing.
         If UBound(cadena) = -1 Then Exit Sub
+        ' The file dialog gives slashes on Linux; the folder and name are split at backslashes.
         For j = 0 To UBound(cadena)
-            CargarEnsayo(cadena(j))
+            CargarEnsayo(Replace(cadena(j), "/", "\"))
         Next j
         redibujar()
     End Sub
@@ -617,7 +620,7 @@ Partial Friend Class frmMain
 
                         Select Case fin
                             Case "max_time"
-                                r.Cells("time").Value = valor
+                                r.Cells("Time").Value = valor
                             Case "max_speed"
                                 r.Cells("Vmax").Value = valor
                             Case "max_force", "ften"
@@ -625,7 +628,7 @@ Partial Friend Class frmMain
                             Case "fcom"
                                 r.Cells("Fcom").Value = valor
                             Case "max_temp"
-                                r.Cells("tmax").Value = valor
+                                r.Cells("Tmax").Value = valor
 
                             Case "diameter", "stroke"
                                 r.Cells("stroke").Value = valor
@@ -668,9 +671,9 @@ Partial Friend Class frmMain
             End While
 
             ' LOF - Seek + 1 is the number of bytes left after the header, since Seek is 1-based.
-            ' Dividing by the 3 channels caps test_length, so a header length longer than the data
-            ' cannot read past the end.
-            Dim max_length As Long = (LOF(1) - Seek(1) + 1) \ 3
+            ' Dividing by the 3 channels of 4-byte Singles caps test_length, so a header length
+            ' longer than the data cannot read past the end.
+            Dim max_length As Long = (LOF(1) - Seek(1) + 1) \ 12
             If max_length < 0 Then max_length = 0
             If test_length < 0 Then test_length = 0
             If test_length > max_length Then test_length = max_length

@@ -17,7 +17,7 @@ Partial Friend Class frmMain
         Dim r As DataGridViewRow = grd.Rows(num_ensayo)
         Dim nc = "ShockAnalyzer VDEC-22-2010" + vbCrLf
         nc = nc & "version=1.5" + vbCrLf
-        nc = nc & "max_time=" & r.Cells("Tmax").Value & vbCrLf
+        nc = nc & "max_time=" & r.Cells("Time").Value & vbCrLf
         nc = nc & "max_speed=" & r.Cells("Vmax").Value & vbCrLf
         nc = nc & "Ften=" & r.Cells("Ften").Value & vbCrLf
         nc = nc & "Fcom=" & r.Cells("Fcom").Value & vbCrLf
@@ -205,7 +205,6 @@ L0: MsgBox(msg(66), MsgBoxStyle.Exclamation)
         vsd_maxrpm = Val(GetSetting("ShockAnalyzer", "main", "vsd_maxrpm", "400"))
         closed_loop = Val(GetSetting("ShockAnalyzer", "main", "closed_loop", "1"))
         direction = GetSetting("ShockAnalyzer", "main", "direction", "1")
-        direction = -1
         peak_max = GetSetting("ShockAnalyzer", "main", "peak_max", 1)
         test_comment = GetSetting("ShockAnalyzer", "main", "comment", "")
         puerto = Val(GetSetting("ShockAnalyzer", "main", "commport", "2"))

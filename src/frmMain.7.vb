@@ -61,7 +61,7 @@ Partial Friend Class frmMain
 		SaveSetting("ShockAnalyzer", "dyno", "type", Str(gear_type))
 		SaveSetting("ShockAnalyzer", "dyno", "position", Str(frmData.DefInstance.cmbPosition.SelectedIndex))
 		
-		SaveSetting("ShockAnalyzer", "scale", "max_time", Str(Me.MAX_SEC))
+		SaveSetting("ShockAnalyzer", "scale", "max_sec", Str(Me.MAX_SEC))
 		SaveSetting("ShockAnalyzer", "scale", "max_speed", Str(Me.MAX_SPEED))
 		SaveSetting("ShockAnalyzer", "scale", "max_force", Str(Me.MAX_FORCE))
 		
@@ -133,7 +133,7 @@ Partial Friend Class frmMain
 		If dibujar Then
 			' When redrawing, the grid's stored peak string is kept; a new run starts with empty
 			' strings.
-			cadena_maxspeed = Me.grd.Item("vmax", num_ensayo).Value
+			cadena_maxspeed = Me.grd.Item("Vmax", num_ensayo).Value
 		Else
 			cadena_maxspeed = ""
 			cadena_maxforce = ""
@@ -236,7 +236,7 @@ Partial Friend Class frmMain
 			.Cells.Item("Ften").ToolTipText = " " & Replace(cadena_maxforce & ";", ";", " " & str_force & vbNewLine)
 			.Cells.Item("Fcom").Value = cadena_minforce
 			.Cells.Item("Fcom").ToolTipText = " " & Replace(cadena_minforce & ";", ";", " " & str_force & vbNewLine)
-			.Cells.Item("tmax").Value = redondeo(maxtemp * coef_temp + offset_temp, 1)
+			.Cells.Item("Tmax").Value = redondeo(maxtemp * coef_temp + offset_temp, 1)
 			.Cells.Item("length").Value = test_length
 			' Raw peak speeds as "max;min"; this is cleared at the start of a new run.
 			.Cells.Item("maximos").Value = maxSpeed & ";" & minSpeed

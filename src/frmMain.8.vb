@@ -65,6 +65,7 @@ Partial Friend Class frmMain
         redibujar()
         If cambios = True Then
             grd("changed", e.RowIndex).Value = "*"
+            num_ensayo = e.RowIndex
             If autosave Then GuardarEnsayo()
         End If
 
@@ -127,9 +128,9 @@ Partial Friend Class frmMain
     Private Sub color_ensayo(ByVal it As DataGridViewRow)
         Dim style As DataGridViewCellStyle
         style = it.Cells.Item("name").Style
-        style.BackColor = ColorTranslator.FromOle(colores(it.Index, 0))
+        style.BackColor = ColorTranslator.FromOle(colores(it.Index And 7, 0))
         ' Dark backgrounds get white text so the test name stays readable.
-        If Intensidad(colores(it.Index, 0)) < 128 Then
+        If Intensidad(colores(it.Index And 7, 0)) < 128 Then
             style.ForeColor = System.Drawing.Color.White
         Else
             style.ForeColor = System.Drawing.Color.Black
@@ -254,15 +255,19 @@ Partial Friend Class frmMain
         Dim vForce() As Single
         Dim lastmodo As Integer
         Dim lastav As Boolean
+        num_ensayo = grd.CurrentRow.Index
         lastmodo = modo
         lastav = average
         Dim lastaj As Boolean
         lastaj = ajustar
-        ' Averaging and width fitting are forced on for this redraw, because the averaged arrays
-        ' are read right after it.
+        ' Averaging and width fitting are forced on, in a plot against speed, for this redraw,
+        ' because the averaged arrays are read right after it.
+        modo = 2
         average = True
         ajustar = True
         RedibujarGraficas(Nothing, Nothing, False, num_ensayo)
+        ' The redraw leaves num_ensayo on the last row.
+        num_ensayo = grd.CurrentRow.Index
 
         ReDim vSpeed(test_teeth)
         ReDim vForce(test_teeth)

@@ -358,9 +358,9 @@ Module modulo
                             ctl.Text = s
                         End If
                         If tt <> "" Then
-                            ' Late-bound: the form must expose a ToolTip member whenever a tooltip
+                            ' Late-bound: the form must expose a ToolTip1 member whenever a tooltip
                             ' part exists.
-                            CObj(f).ToolTip.SetToolTip(ctl, tt)
+                            CObj(f).ToolTip1.SetToolTip(ctl, tt)
                         End If
                         On Error GoTo 0
                     End If

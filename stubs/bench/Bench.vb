@@ -35,6 +35,7 @@ Module Program
         Dim last As Double = 0, lastId As Double = -1, lastIdle As Double = 0
         Dim angle As Double = 0, teethDue As Double = 0, toothCount As Long = 0
         Dim temperature As Double = 25, staticLoad As Integer = 0
+        Dim gap As Boolean = False
 
         Do
             Thread.Sleep(20)
@@ -67,11 +68,18 @@ Module Program
                     Dim count = Clip(Math.Round(ClockHz * 60 / (rpm * teeth)), 1, 65535)
                     For i = 1 To n
                         angle += 2 * Math.PI / teeth
-                        If angle >= 2 * Math.PI Then angle -= 2 * Math.PI
+                        ' The gear lacks its first tooth, which marks each turn: no pulse comes
+                        ' there, so the next pulse reports twice the tooth time.
+                        If angle >= 2 * Math.PI - 0.000001 Then
+                            angle = 0
+                            gap = True
+                            Continue For
+                        End If
                         Dim speed = Stroke / 2 * omega * Math.Cos(angle)
                         Dim force = Clip(Math.Round(speed * CountsPerMs), -32767, 32767)
                         AddSample(out, 1, CInt(Clip(force + staticLoad, -32768, 32767)))
-                        AddSample(out, 0, CInt(count))
+                        AddSample(out, 0, CInt(Clip(count * If(gap, 2, 1), 1, 65535)))
+                        gap = False
                         toothCount += 1
                         temperature = Math.Min(temperature + 0.0002, 80)
                         If toothCount Mod 50 = 0 Then AddSample(out, 2, CInt(temperature))
