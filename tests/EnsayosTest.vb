@@ -248,4 +248,59 @@ Public Class EnsayosTest
         Assert.AreEqual(16, lineas.Length)
     End Sub
 
+    ' The preview has one page a test in the detailed report and one page in the screenshot
+    ' report, each with the table and the graphs on it.
+    <Test>
+    Public Sub VistaPrevia_PaginasDeCadaInforme()
+        Dim f = Arrancar()
+        Abrir(f, "A1", "B2")
+        logo = 0
+        Dim paginas As New List(Of Integer)
+        For Each tipo In {1, 0}
+            AlAbrirse("frmImpresora", Sub(p)
+                                          Dim doc = CType(p, frmImpresora).doc
+                                          Dim vista As New Printing.PreviewPrintController
+                                          doc.PrintController = vista
+                                          doc.Print()
+                                          Dim hojas = vista.GetPreviewPageInfo()
+                                          paginas.Add(hojas.Length)
+                                          Dim hoja As Bitmap = hojas(0).Image
+                                          Dim tinta = 0
+                                          For x = 0 To hoja.Width - 1 Step 4
+                                              For y = 0 To hoja.Height - 1 Step 4
+                                                  If hoja.GetPixel(x, y).ToArgb() <> Color.White.ToArgb() Then tinta += 1
+                                              Next
+                                          Next
+                                          Assert.Greater(tinta, 300)
+                                          p.Close()
+                                      End Sub)
+            report_type = tipo
+            f.mnPreview_Click(Nothing, EventArgs.Empty)
+        Next
+        CollectionAssert.AreEqual({2, 1}, paginas)
+    End Sub
+
+    ' Printing sends the pages to the printer: a new job completes on CUPS's default queue.
+    <Test>
+    Public Sub Imprimir_EnviaLaImpresora()
+        Dim f = Arrancar()
+        Abrir(f, "A1")
+        logo = 0
+        Dim trabajos = Function() As Integer
+                           Dim inicio As New ProcessStartInfo("lpstat", "-W completed -o") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                           Using lp = Process.Start(inicio)
+                               Dim salida = lp.StandardOutput.ReadToEnd()
+                               lp.WaitForExit()
+                               Return salida.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+                           End Using
+                       End Function
+        Dim antes = trabajos()
+        f.mnImprimir_Click(Nothing, EventArgs.Empty)
+        Dim fin = DateTime.Now.AddSeconds(20)
+        Do While trabajos() = antes And DateTime.Now < fin
+            Threading.Thread.Sleep(200)
+        Loop
+        Assert.AreEqual(antes + 1, trabajos())
+    End Sub
+
 End Class

@@ -144,7 +144,7 @@ Module Programa
 
     ' A pseudo-terminal pair made with socat: the program opens one end as serial port n
     ' (/dev/ttyS<n-1>), and the test writes the bench's bytes into the other.
-    Public Function Banco(ByVal puerto As Integer) As FileStream
+    Public Function AbrirBanco(ByVal puerto As Integer) As FileStream
         Cerrar()
         Dim enlace = Path.Combine(Path.GetTempPath(), "banco" & puerto)
         Dim dispositivo = "/dev/ttyS" & (puerto - 1)
