@@ -14,7 +14,7 @@ Public Class BancoTest
     End Sub
 
     ' "#SHK" says connected at once; a timer period with nothing from the bench says
-    ' disconnected.
+    ' disconnected. Leaving the program tells the bench to stop.
     <Test>
     Public Sub Conexion_ConectadoYDesconectado()
         Dim banco = AbrirBanco(Puerto)
@@ -28,6 +28,8 @@ Public Class BancoTest
         Assert.AreEqual("Connected", f.estado.Panels(3).Text)
         Llamar(f, "tmrRun_Tick", f, EventArgs.Empty)
         Assert.AreEqual("Disconnected", f.estado.Panels(3).Text)
+        f.Close()
+        Assert.AreEqual(Asc("S"), banco.ReadByte())
     End Sub
 
     ' A sample gives the raw and the scaled value of its channel, also when its bytes come in
@@ -50,12 +52,14 @@ Public Class BancoTest
         Assert.AreEqual(-0.02, ch_value(1), 0.0001)
     End Sub
 
-    ' Configuración asks the bench for its settings with "&" and shows what it reports.
+    ' Configuración asks the bench for its settings with "&", shows what it reports, and sends
+    ' a new Kp as a packet.
     <Test>
     Public Sub Configuracion_MuestraLosAjustesDelBanco()
         Dim banco = AbrirBanco(Puerto)
         Dim f = Arrancar(Puerto)
-        Dim kp, ki, offset, dientes As Object
+        Dim kp, ki, offset As Object
+        Dim paquete(3) As Byte
         AlAbrirse("frmConfiguracion", Sub(c)
                                           Dim cf As frmConfiguracion = c
                                           Assert.AreEqual(Asc("&"), banco.ReadByte())
@@ -64,6 +68,8 @@ Public Class BancoTest
                                                                                            kp = cf.cmbKp.SelectedIndex
                                                                                            ki = cf.cmbKi.SelectedIndex
                                                                                            offset = cf.cmbOffset.SelectedItem
+                                                                                           cf.cmbKp.SelectedIndex = 4
+                                                                                           banco.Read(paquete, 0, 4)
                                                                                            cf.Close()
                                                                                        End Sub)
                                       End Sub)
@@ -71,6 +77,7 @@ Public Class BancoTest
         Assert.AreEqual(3, kp)
         Assert.AreEqual(2, ki)
         Assert.AreEqual(-3, offset)
+        CollectionAssert.AreEqual({Asc("P") + 128, 4, 0, (Asc("P") + 128) Xor 4}, paquete)
     End Sub
 
     ' COM Auto opens the ports in turn and keeps the one where the bench answers.
