@@ -151,16 +151,11 @@ Public Class BancoTest
         Assert.That(Val(f.grd("Fcom", 0).Value), [Is].InRange(480, 495))
         Assert.AreEqual(358 * 0.0025, Val(f.grd("Time", 0).Value), 0.01)
         Assert.AreEqual("TEST_002", test_Name)
-        Dim antes = Array.ConvertAll(Enumerable.Range(0, f.grd.ColumnCount).ToArray(), Function(c) "" & f.grd(c, 0).Value)
+        Dim antes = Fila(f)
 
         Dim archivo = Path.Combine(Carpeta, "TEST_001.shk")
-        Dim cabeza = Text.Encoding.ASCII.GetString(File.ReadAllBytes(archivo))
-        StringAssert.Contains("max_temp=" & f.grd("Tmax", 0).Value & vbCrLf, cabeza)
-        f.mnNuevo_Click(Nothing, EventArgs.Empty)
-        Llamar(f, "CargarGrupo", New Object() {New String() {archivo}})
-        For c = 0 To f.grd.ColumnCount - 1
-            If f.grd.Columns(c).Name <> "date" Then Assert.AreEqual(antes(c), "" & f.grd(c, 0).Value, f.grd.Columns(c).Name)
-        Next
+        StringAssert.Contains("max_temp=" & f.grd("Tmax", 0).Value & vbCrLf, Cabecera(archivo))
+        ReabrirIgual(f, archivo, antes)
     End Sub
 
     ' The wizard takes the zero from the mean of the last readings with no load, and the scale

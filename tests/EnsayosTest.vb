@@ -9,11 +9,6 @@ Public Class EnsayosTest
         Return f.grd.Columns(nombre).Index
     End Function
 
-    Private Function Cabecera(ByVal archivo As String) As String
-        Dim texto = Text.Encoding.ASCII.GetString(File.ReadAllBytes(archivo))
-        Return texto.Substring(0, texto.IndexOf("#"))
-    End Function
-
     ' Several files at once: one row each with its header values, and their curves.
     <Test>
     Public Sub Abrir_UnaFilaPorArchivoConSusCurvas()
@@ -132,17 +127,13 @@ Public Class EnsayosTest
                                 End Sub)
         f.mnGuardarComo_Click(Nothing, EventArgs.Empty)
         Assert.AreEqual("COPIA", f.grd("name", 0).Value)
-        Dim antes = Array.ConvertAll(Enumerable.Range(0, f.grd.ColumnCount).ToArray(), Function(c) f.grd(c, 0).Value)
+        Dim antes = Fila(f)
         Dim muestras = CType(ensayos(1), Single(,)).Clone()
         Dim cabeza = Cabecera(Path.Combine(Carpeta, "COPIA.shk"))
         StringAssert.Contains("max_time=" & f.grd("Time", 0).Value & vbCrLf, cabeza)
         StringAssert.Contains("max_temp=30.0" & vbCrLf, cabeza)
 
-        f.mnNuevo_Click(Nothing, EventArgs.Empty)
-        Llamar(f, "CargarGrupo", New Object() {New String() {Path.Combine(Carpeta, "COPIA.shk")}})
-        For c = 0 To f.grd.ColumnCount - 1
-            If f.grd.Columns(c).Name <> "date" Then Assert.AreEqual("" & antes(c), "" & f.grd(c, 0).Value, f.grd.Columns(c).Name)
-        Next
+        ReabrirIgual(f, Path.Combine(Carpeta, "COPIA.shk"), antes)
         Dim despues As Single(,) = ensayos(1)
         For i = 0 To 355
             For ch = 0 To 2

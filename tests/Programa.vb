@@ -74,6 +74,26 @@ Module Programa
         Return archivos
     End Function
 
+    ' The text header of a test file, up to its "#".
+    Public Function Cabecera(ByVal archivo As String) As String
+        Dim texto = Text.Encoding.ASCII.GetString(File.ReadAllBytes(archivo))
+        Return texto.Substring(0, texto.IndexOf("#"))
+    End Function
+
+    ' The first row's cells as text; ReabrirIgual clears the table, opens archivo as Abrir does
+    ' and checks that its row shows the same, but for the file's date.
+    Public Function Fila(ByVal f As frmMain) As String()
+        Return Enumerable.Range(0, f.grd.ColumnCount).Select(Function(c) CStr("" & f.grd(c, 0).Value)).ToArray()
+    End Function
+
+    Public Sub ReabrirIgual(ByVal f As frmMain, ByVal archivo As String, ByVal antes() As String)
+        f.mnNuevo_Click(Nothing, EventArgs.Empty)
+        Llamar(f, "CargarGrupo", New Object() {New String() {archivo}})
+        For c = 0 To f.grd.ColumnCount - 1
+            If f.grd.Columns(c).Name <> "date" Then Assert.AreEqual(antes(c), "" & f.grd(c, 0).Value, f.grd.Columns(c).Name)
+        Next
+    End Sub
+
     ' Whether the plot shows a pixel of the colour that test number n draws its force in.
     Public Function Dibujado(ByVal f As frmMain, ByVal n As Short) As Boolean
         Dim color = ColorTranslator.FromOle(ColorCanal(n, 0)).ToArgb()
