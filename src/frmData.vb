@@ -238,9 +238,10 @@ Friend Class frmData
 
         End If
 
-        ' The first close only hides the form and cancels, so DefInstance keeps the same instance
-        ' and its grid. If the form is already hidden, the close goes ahead.
-        If Not Me.Visible Then Exit Sub
+        ' A modeless close only hides the form and cancels, so DefInstance keeps the same instance
+        ' and its grid. A dialog's close already keeps it, and must go ahead for its owner to be
+        ' enabled again; so does the close of a form already hidden.
+        If Not Me.Visible Or Me.Modal Then Exit Sub
         Me.Hide()
         e.Cancel = True
     End Sub
@@ -287,7 +288,7 @@ Friend Class frmData
         refrescar()
         SaveSetting("ShockAnalyzer", "main", "test_seq", test_seq)
 
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub btnZero_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZero.Click

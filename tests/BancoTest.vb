@@ -101,9 +101,9 @@ Public Class BancoTest
     End Sub
 
     ' A test run: the setup window's gauge follows the bench, Empezar starts recording, the
-    ' samples come in while the running window is shown, Stop ends it; the new row holds the
-    ' results, the test is saved as TEST_001.shk, opens again with the same values, and the next
-    ' name is TEST_002.
+    ' samples come in while the running window is shown, Stop ends it and the main window is
+    ' enabled again; the new row holds the results, the test is saved as TEST_001.shk, opens
+    ' again with the same values, and the next name is TEST_002.
     <Test>
     Public Sub Ensayo_GrabaLasMuestrasDelBanco()
         Dim banco = AbrirBanco(Puerto)
@@ -141,6 +141,8 @@ Public Class BancoTest
                                 End Sub)
         f.mnRun_Click(Nothing, EventArgs.Empty)
 
+        ' The main window takes input again once both dialogs are gone.
+        Assert.IsTrue(f.Enabled)
         Assert.AreEqual(200, aguja, 1)
         Assert.AreEqual(356, mostradas)
         Assert.AreEqual(1, f.grd.Rows.Count)
