@@ -284,8 +284,8 @@ Partial Friend Class frmMain
         frmConfiguracion_.ShowDialog()
         frmConfiguracion_ = Nothing
 
-        ' The settings are saved first, then language, scales, grid headers and values are
-        ' reloaded in the same order as at load.
+        ' The settings are saved first, then language, scales and grid headers are reloaded in
+        ' the same order as at load; the redraw computes each test's values again.
         GuardarINI()
 
         CargarIdioma()
@@ -295,7 +295,6 @@ Partial Friend Class frmMain
         ConstantesEscalas()
         CargarGrid()
         redibujar()
-        CargarValores()
     End Sub
 
     Public Sub mnDir_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnDir.Popup

@@ -95,10 +95,13 @@ Public Class ArranqueTest
         Assert.AreEqual(1, direction)
     End Sub
 
-    ' Every field that Aceptar stores is saved and used after a new start.
+    ' Every field that Aceptar stores is saved and used after a new start; an open test's values
+    ' are computed again in the new units.
     <Test>
     Public Sub Configuracion_GuardaYUsaCadaCampo()
         Dim f = Arrancar()
+        Abrir(f, "A1")
+        Dim vmax = f.grd("Vmax", 0).Value
         Dim idiomas As Object = Nothing
         AlAbrirse("frmConfiguracion", Sub(c)
                                           Dim cf As frmConfiguracion = c
@@ -124,6 +127,7 @@ Public Class ArranqueTest
         f.mnConfiguracion_Click(Nothing, EventArgs.Empty)
         CollectionAssert.Contains(idiomas, "english")
         Assert.AreEqual("Fext (Kg)", f.grd.Columns("Ften").HeaderText)
+        Assert.AreEqual(Val(vmax) * 1000, Val(f.grd("Vmax", 0).Value), 1)
         f.Close()
         f = Arrancar(conservar:=True)
         Assert.AreEqual(1, units)
