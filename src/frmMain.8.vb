@@ -127,7 +127,10 @@ Partial Friend Class frmMain
 
     Private Sub color_ensayo(ByVal it As DataGridViewRow)
         Dim style As DataGridViewCellStyle
-        style = it.Cells.Item("name").Style
+        ' A style of its own: Mono's new cells share their column template's style, which would
+        ' give every row the colour of the last.
+        style = New DataGridViewCellStyle(it.Cells.Item("name").Style)
+        it.Cells.Item("name").Style = style
         style.BackColor = ColorTranslator.FromOle(colores(it.Index And 7, 0))
         ' Dark backgrounds get white text so the test name stays readable.
         If Intensidad(colores(it.Index And 7, 0)) < 128 Then

@@ -171,7 +171,7 @@ Public Class EnsayosTest
         Assert.AreEqual(0, ensayos.Count)
     End Sub
 
-    ' The tenth test takes the colour of the second again.
+    ' The tenth test takes the colour of the second again; the first keeps its own.
     <Test>
     Public Sub Abrir_DiezEnsayos()
         Dim f = Arrancar()
@@ -179,6 +179,7 @@ Public Class EnsayosTest
         Assert.AreEqual(10, f.grd.Rows.Count)
         Assert.IsFalse(cargando)
         Assert.AreEqual(f.grd("name", 1).Style.BackColor, f.grd("name", 9).Style.BackColor)
+        Assert.AreNotEqual(f.grd("name", 0).Style.BackColor, f.grd("name", 9).Style.BackColor)
     End Sub
 
     ' A header length longer than the data is cut to the samples the file holds.
