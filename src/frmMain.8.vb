@@ -36,6 +36,8 @@ Partial Friend Class frmMain
             If frmComments.ShowDialog = Windows.Forms.DialogResult.OK Then
                 grd.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Replace(frmComments.txtComments.Text, vbLf, "|")
                 cambios = True
+                ' Mono validates only cells edited in place, so the dialog's edit is taken now.
+                grd_CellValidated(sender, e)
             End If
         End If
     End Sub
@@ -59,7 +61,8 @@ Partial Friend Class frmMain
         End Select
     End Sub
 
-    Private Sub grd_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grd.CellValidated
+    ' Mono raises CellValidated before it commits an edit and CellEndEdit after, so both run this.
+    Private Sub grd_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grd.CellValidated, grd.CellEndEdit
 
         If cargando = True Then Exit Sub
         redibujar()

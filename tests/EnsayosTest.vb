@@ -82,8 +82,9 @@ Public Class EnsayosTest
         Dim vmax = f.grd("Vmax", 0).Value
 
         f.grd.CurrentCell = f.grd("stroke", 0)
-        f.grd("stroke", 0).Value = "40"
-        Llamar(f, "grd_CellValidated", f.grd, New DataGridViewCellEventArgs(Columna(f, "stroke"), 0))
+        f.grd.BeginEdit(True)
+        f.grd.EditingControl.Text = "40"
+        f.grd.EndEdit()
         Assert.AreNotEqual(vmax, f.grd("Vmax", 0).Value)
         StringAssert.Contains("stroke=40" & vbCrLf, Cabecera(Path.Combine(Carpeta, "A1.shk")))
         StringAssert.Contains("stroke=50" & vbCrLf, Cabecera(Path.Combine(Carpeta, "B2.shk")))
@@ -96,7 +97,6 @@ Public Class EnsayosTest
                                  End Sub)
         Llamar(f, "grd_CellClick", f.grd, New DataGridViewCellEventArgs(Columna(f, "coment"), 1))
         Assert.AreEqual("uno|dos", f.grd("coment", 1).Value)
-        Llamar(f, "grd_CellValidated", f.grd, New DataGridViewCellEventArgs(Columna(f, "coment"), 1))
         Assert.AreEqual("*", f.grd("changed", 1).Value)
 
         f.grd("see", 0).Value = False
