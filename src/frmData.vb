@@ -238,12 +238,9 @@ Friend Class frmData
 
         End If
 
-        ' A modeless close only hides the form and cancels, so DefInstance keeps the same instance
-        ' and its grid. A dialog's close already keeps it, and must go ahead for its owner to be
-        ' enabled again; so does the close of a form already hidden.
-        If Not Me.Visible Or Me.Modal Then Exit Sub
-        Me.Hide()
-        e.Cancel = True
+        ' The form is only shown as a dialog, whose close hides it without disposing it, so
+        ' DefInstance keeps the same instance and its grid. Cancelling the close would leave the
+        ' main window disabled under Mono.
     End Sub
 
     Private Sub refrescar()
