@@ -91,6 +91,8 @@ Partial Friend Class frmMain
 
             Dim ancho_guardado As Integer
             With grd.Columns.Item(nombre)
+                ' The rows stay in the order of the tests, which the form keeps by row number.
+                .SortMode = DataGridViewColumnSortMode.NotSortable
                 If noeditable Then
                     .ReadOnly = True
                     .CellTemplate.Style.BackColor = Color.LightGray

@@ -73,12 +73,16 @@ Public Class EnsayosTest
         StringAssert.StartsWith("X=", f.lblCursor.Text)
     End Sub
 
-    ' Unticking "see" hides the curve; a stroke edit redraws, marks and autosaves its own row;
-    ' the comment dialog fills the cell; the column chooser hides a column and its width is kept.
+    ' A click on a header leaves the rows in the order the tests were opened in; unticking "see"
+    ' hides the curve; a stroke edit redraws, marks and autosaves its own row; the comment dialog
+    ' fills the cell; the column chooser hides a column and its width is kept.
     <Test>
     Public Sub Tabla_VerComentarioCeldasYColumnas()
         Dim f = Arrancar()
         Abrir(f, "A1", "B2")
+        Dim encabezado = f.grd.GetCellDisplayRectangle(Columna(f, "Ften"), -1, False)
+        Llamar(f.grd, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, encabezado.X + 5, encabezado.Y + 5, 0))
+        Assert.AreEqual("A1", f.grd("name", 0).Value)
         Dim vmax = f.grd("Vmax", 0).Value
 
         f.grd.CurrentCell = f.grd("stroke", 0)
