@@ -64,7 +64,7 @@ Friend Class frmData
         ' regulación en bucle cerrado, no lo ofrecemos en pantalla
         optSpeed0.Enabled = version > 1.5
         optSpeed1.Enabled = version > 1.5
-        If version < 1.5 Then closed_loop = False
+        If version <= 1.5 Then closed_loop = False
 
         If closed_loop Then
             optSpeed1.Checked = True

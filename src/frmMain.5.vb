@@ -228,8 +228,12 @@ Partial Friend Class frmMain
                                     ' step.
                                     ah = -1
                                     dato_ = Chr(arr(0))
+                                    ' A command that the bench leaves unfinished is dropped after a
+                                    ' second, and the next byte is read as a channel byte.
+                                    Dim fin As Double = DateAndTime.Timer + 1
                                     Do
                                         While com.Read(1) = -1
+                                            If DateAndTime.Timer > fin Then ah = 0 : Exit Sub
                                         End While
                                         If UBound(arr) < 0 Then
                                             Exit Sub
@@ -297,8 +301,9 @@ Partial Friend Class frmMain
                     ' Worked example: dato 11520 gives valor 0.1, and with gear_teeth 10,
                     ' rpm_value = 60 / 0.1 / 10 = 60.
                     valor = dato / 115200.0#
+                    ' A reading of 0 has no period, so the last rpm stands.
+                    rpm_value = 60 / valor / gear_teeth
                 End If
-                rpm_value = 60 / valor / gear_teeth
 
                 If rpm_value > aa Then
                     aa = rpm_value

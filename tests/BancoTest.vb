@@ -14,7 +14,8 @@ Public Class BancoTest
     End Sub
 
     ' "#SHK" says connected at once; a timer period with nothing from the bench says
-    ' disconnected. Leaving the program tells the bench to stop.
+    ' disconnected; a command cut short does not hang the program. Leaving the program tells the
+    ' bench to stop.
     <Test>
     Public Sub Conexion_ConectadoYDesconectado()
         Dim banco = AbrirBanco(Puerto)
@@ -28,6 +29,14 @@ Public Class BancoTest
         Assert.AreEqual("Connected", f.estado.Panels(3).Text)
         Llamar(f, "tmrRun_Tick", f, EventArgs.Empty)
         Assert.AreEqual("Disconnected", f.estado.Panels(3).Text)
+        ' A command that the bench leaves unfinished for three seconds is given up after one.
+        Enviar(banco, Text.Encoding.ASCII.GetBytes("#SH"))
+        Dim resto As New Threading.Timer(Sub(o) Enviar(banco, 13), Nothing, 3000, -1)
+        Dim inicio = DateTime.Now
+        Leer(f)
+        Assert.Less((DateTime.Now - inicio).TotalSeconds, 2.5)
+        Esperar(3)
+        resto.Dispose()
         f.Close()
         Assert.AreEqual(Asc("S"), banco.ReadByte())
     End Sub
@@ -50,6 +59,12 @@ Public Class BancoTest
         Enviar(banco, Muestra(1, &HFFFF))
         Leer(f)
         Assert.AreEqual(-0.02, ch_value(1), 0.0001)
+        ' A pickup reading of 0 keeps the last speed.
+        Enviar(banco, Muestra(0, 288))
+        Leer(f)
+        Enviar(banco, Muestra(0, 0))
+        Leer(f)
+        Assert.AreEqual(200, ch_value(0), 0.01)
     End Sub
 
     ' Configuración asks the bench for its settings with "&", shows what it reports, and sends
@@ -158,6 +173,12 @@ Public Class BancoTest
         Dim archivo = Path.Combine(Carpeta, "TEST_001.shk")
         StringAssert.Contains("max_temp=" & f.grd("Tmax", 0).Value & vbCrLf, Cabecera(archivo))
         ReabrirIgual(f, archivo, antes)
+
+        ' A bench of version 1.5 has no closed loop, so the setup window turns it off.
+        version = 1.5
+        closed_loop = True
+        Llamar(frmData.DefInstance, "frmData_Load", Nothing, EventArgs.Empty)
+        Assert.IsFalse(closed_loop)
     End Sub
 
     ' The wizard takes the zero from the mean of the last readings with no load, and the scale
