@@ -234,7 +234,7 @@ Partial Friend Class frmMain
             .Filter = msg(40)
 
             On Error Resume Next
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
             If Err.Number Then Exit Sub
             If .FileName = "" Then Exit Sub
             On Error GoTo 0

@@ -55,18 +55,18 @@ Partial Friend Class frmMain
         r = grd.Rows(num_ensayo)
         ' The file under the previous name is deleted before the new one is written. A read-only
         ' file is deleted only if the user says Yes, and No cancels the whole save.
-        If Dir(ruta & nombre_antiguo & ".shk") <> "" Then
+        If Dir(ruta & nombre_antiguo & "_MULTI.shk") <> "" Then
             Dim f As Short
-            f = GetAttr(ruta & nombre_antiguo & ".shk")
+            f = GetAttr(ruta & nombre_antiguo & "_MULTI.shk")
             If (f And FileAttribute.ReadOnly) <> 0 Then
                 If MsgBox(msg(65), MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
                 ' Only SetAttr is routed to L0, so a failure there shows msg(66) and nothing is
                 ' written.
                 On Error GoTo L0
-                SetAttr(ruta & nombre_antiguo & ".shk", f And (Not FileAttribute.ReadOnly))
+                SetAttr(ruta & nombre_antiguo & "_MULTI.shk", f And (Not FileAttribute.ReadOnly))
                 On Error GoTo 0
             End If
-            Kill(ruta & nombre_antiguo & ".shk")
+            Kill(ruta & nombre_antiguo & "_MULTI.shk")
         End If
         ' File number 1 is fixed, so only one save can have a file open at a time.
         FileOpen(1, ruta & r.Cells("name").Value & "_MULTI.shk", OpenMode.Binary, OpenAccess.Write)
@@ -75,7 +75,7 @@ Partial Friend Class frmMain
         FilePut(1, "#")
         For i = 0 To grd.RowCount - 1
             r = grd.Rows(i)
-            canal = ensayos(num_ensayo + 1)
+            canal = ensayos(i + 1)
             x = 0
             y = 0
             ' Three passes, x = 0, 1, 2, one per channel column of canal. This matches the

@@ -210,7 +210,7 @@ Partial Friend Class frmMain
 		
 		'almaceno los máximos del ensayo para hacer la gráfica de los ensayos
 		If tiempo > MAX_SEC Then MAX_SEC = tiempo
-		If Me.minSpeed > MIN_SPEED Then MIN_SPEED = Me.minSpeed
+		If Me.minSpeed < MIN_SPEED Then MIN_SPEED = Me.minSpeed
 		If Me.maxSpeed > MAX_SPEED Then MAX_SPEED = Me.maxSpeed
 		If Me.maxPos > MAX_POS Then MAX_POS = Me.maxPos
 		' MAX_FORCE covers both directions, so one scale fits compression and tension.
@@ -591,6 +591,7 @@ comm_err:
 		' Speed is skipped on the first sample, where it is always 0.
 		If Not primero Then
 			If speed > maxSpeed Then maxSpeed = speed
+			If speed < minSpeed Then minSpeed = speed
 		End If
 		If position > Me.maxPos Then Me.maxPos = position
 		' Fcom holds compression as a positive magnitude.

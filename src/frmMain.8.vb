@@ -28,7 +28,7 @@ Partial Friend Class frmMain
 #Region "Tabla de ensayos"
 
     Private Sub grd_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grd.CellClick
-        If e.ColumnIndex < 0 Then Exit Sub
+        If e.ColumnIndex < 0 Or e.RowIndex < 0 Then Exit Sub
         If grd.Columns(e.ColumnIndex).Name = "coment" Then
             ' The grid stores "|" in place of line breaks so the cell stays single-line; the
             ' dialog gets real breaks back.
@@ -289,6 +289,7 @@ Partial Friend Class frmMain
         FileOpen(1, file, OpenMode.Binary, OpenAccess.Write)
         If Err.Number Then
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+            modo = lastmodo : average = lastav : ajustar = lastaj
             Exit Sub
         End If
         On Error GoTo 0
@@ -313,7 +314,7 @@ Partial Friend Class frmMain
                 FilePut(1, "SPEED" & vbTab & "FORCE (" & msg(143) & ")" & vbCrLf)
                 ' Moves to where the speed turns from zero or negative to positive, the start of
                 ' the first direction.
-                Do While Not (ns <= 0 And vSpeed(i) > 0)
+                Do While Not (ns <= 0 And vSpeed(i) > 0) And i < test_teeth
                     ns = vSpeed(i)
                     nf = vForce(i)
                     i = i + 1
@@ -322,7 +323,7 @@ Partial Friend Class frmMain
                 FilePut(1, "SPEED" & vbTab & "FORCE (" & msg(144) & ")" & vbCrLf)
                 ' Moves to where the speed turns from positive to zero or negative, the start of
                 ' the second direction.
-                Do While Not (ns > 0 And vSpeed(i) <= 0)
+                Do While Not (ns > 0 And vSpeed(i) <= 0) And i < test_teeth
                     ns = vSpeed(i)
                     nf = vForce(i)
                     i = i + 1

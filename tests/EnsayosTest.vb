@@ -34,6 +34,9 @@ Public Class EnsayosTest
         Assert.That(Val(f.grd("Fcom", 0).Value), [Is].InRange(975, 980))
         Dim vmax = Val(f.grd("Vmax", 0).Value)
         Assert.That(vmax, [Is].InRange(0.52, 0.524))
+        ' The lowest speed is the top speed the other way.
+        Dim maximos = Split(f.grd("maximos", 0).Value, ";")
+        Assert.AreEqual(-Val(maximos(0)), Val(maximos(1)), Val(maximos(0)) / 100)
         Assert.AreEqual("30.0", f.grd("Tmax", 0).Value)
         Assert.AreEqual(358 * 0.0025, Val(f.grd("Time", 0).Value), 0.01)
     End Sub
@@ -117,12 +120,15 @@ Public Class EnsayosTest
         Assert.IsTrue(f.grd.Columns("date").Visible)
     End Sub
 
-    ' Save as writes <name>.shk in the data folder; it opens again with the same values and
-    ' samples, its time as its time and its temperature as its temperature.
+    ' Save as writes <name>.shk in the data folder, and nothing when cancelled; it opens again with
+    ' the same values and samples, its time as its time and its temperature as its temperature.
     <Test>
     Public Sub GuardarComo_SeAbreConLosMismosValores()
         Dim f = Arrancar()
         Abrir(f, "A1")
+        AlAbrirse("DialogForm", Sub(d) d.CancelButton.PerformClick())
+        f.mnGuardarComo_Click(Nothing, EventArgs.Empty)
+        StringAssert.DoesNotContain("version=", Cabecera(Path.Combine(Carpeta, "A1.shk")))
         AlAbrirse("DialogForm", Sub(d)
                                     Dim dialogo = GetType(CommonDialog).Assembly.GetType("System.Windows.Forms.CommonDialog+DialogForm").GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d)
                                     Dim nombre As ComboBox = GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialogo)
@@ -242,6 +248,16 @@ Public Class EnsayosTest
             Next
         Next
         Assert.AreEqual(16, lineas.Length)
+
+        ' A test with no samples exports no values, and its file is closed.
+        Dim vacio = EscribirEnsayo("VACIO")
+        File.WriteAllBytes(vacio, File.ReadAllBytes(vacio).Take(Cabecera(vacio).Length + 1).ToArray())
+        Llamar(f, "CargarGrupo", New Object() {New String() {vacio}})
+        f.grd.CurrentCell = f.grd("name", 2)
+        Responder(DialogResult.OK)
+        Llamar(f, "mnExport_Click", f, EventArgs.Empty)
+        Assert.AreEqual("OK", Mensaje)
+        Assert.AreEqual(4, File.ReadAllLines(Path.Combine(Carpeta, "VACIO.txt")).Length)
     End Sub
 
     ' The preview has one page a test in the detailed report and one page in the screenshot
