@@ -317,7 +317,7 @@ Friend Class frmImpresora
 
         currentY += salto
         gr.DrawString("Position", fuente_bold, Brushes.Black, LeftCol1 + 0, currentY)
-        gr.DrawString(grd.Rows(i).Cells("stroke").Value, fuente, Brushes.Black, LeftCol1 + start_x1, currentY)
+        gr.DrawString(grd.Rows(i).Cells("angle").Value, fuente, Brushes.Black, LeftCol1 + start_x1, currentY)
 
         currentY += salto
         gr.DrawString("Notes", fuente_bold, Brushes.Black, LeftCol1 + 0, currentY)

@@ -305,7 +305,7 @@ Module modulo
                 str_pos = "m"
                 str_speed = "m/s"
                 dec_speed = 3
-            Case 1 'Unidades en Kg, m/s y ºC
+            Case 1 'Unidades en Kg, mm/s y ºC
                 coef_force = 1
                 str_force = "Kg"
                 str_temp = "ºC"
@@ -313,7 +313,7 @@ Module modulo
                 offset_temp = 0
                 coef_speed = 1
                 str_pos = "mm"
-                str_speed = "m/s"
+                str_speed = "mm/s"
                 dec_speed = 1
             Case 2 'Unidades en Lbs, in/s y ºF
                 coef_force = 0.448979

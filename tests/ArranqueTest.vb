@@ -128,6 +128,7 @@ Public Class ArranqueTest
         CollectionAssert.Contains(idiomas, "english")
         Assert.AreEqual("Fext (Kg)", f.grd.Columns("Ften").HeaderText)
         Assert.AreEqual(Val(vmax) * 1000, Val(f.grd("Vmax", 0).Value), 1)
+        StringAssert.EndsWith(" mm/s" & vbNewLine, f.grd("Vmax", 0).ToolTipText)
         f.Close()
         f = Arrancar(conservar:=True)
         Assert.AreEqual(1, units)

@@ -292,20 +292,23 @@ Public Class EnsayosTest
         CollectionAssert.AreEqual({2, 1}, paginas)
     End Sub
 
-    ' Printing sends the pages to the printer: a new job completes on CUPS's default queue.
+    ' Printing sends the pages to the printer: a new job completes on CUPS's default queue, and
+    ' the PDF printer's newest file shows the test's stroke and, as its position, its angle.
     <Test>
     Public Sub Imprimir_EnviaLaImpresora()
         Dim f = Arrancar()
         Abrir(f, "A1")
+        f.grd("angle", 0).Value = 30
         logo = 0
-        Dim trabajos = Function() As Integer
-                           Dim inicio As New ProcessStartInfo("lpstat", "-W completed -o") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-                           Using lp = Process.Start(inicio)
-                               Dim salida = lp.StandardOutput.ReadToEnd()
-                               lp.WaitForExit()
-                               Return salida.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
-                           End Using
-                       End Function
+        Dim salida = Function(orden As String) As String
+                         Dim inicio As New ProcessStartInfo("sh", "-c '" & orden & "'") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                         Using lp = Process.Start(inicio)
+                             Dim texto = lp.StandardOutput.ReadToEnd()
+                             lp.WaitForExit()
+                             Return texto
+                         End Using
+                     End Function
+        Dim trabajos = Function() salida("lpstat -W completed -o").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
         Dim antes = trabajos()
         f.mnImprimir_Click(Nothing, EventArgs.Empty)
         Dim fin = DateTime.Now.AddSeconds(20)
@@ -313,6 +316,9 @@ Public Class EnsayosTest
             Threading.Thread.Sleep(200)
         Loop
         Assert.AreEqual(antes + 1, trabajos())
+        Dim pagina = salida("pdftotext -layout $(ls -t $(getent passwd $(id -u) | cut -d: -f6)/PDF/*.pdf | head -1) -")
+        StringAssert.IsMatch("Stroke +50\n", pagina)
+        StringAssert.IsMatch("Position +30\n", pagina)
     End Sub
 
 End Class
