@@ -169,18 +169,25 @@ Module modulo
     Declare Function RegSetValue Lib "advapi32.dll" Alias "RegSetValueA" (ByVal hKey As Integer, ByVal lpSubKey As String, ByVal dwType As Integer, ByVal lpData As String, ByVal cbData As Integer) As Integer
     Declare Function RegDeleteKey Lib "advapi32.dll" Alias "RegDeleteKeyA" (ByVal hKey As Integer, ByVal lpSubKey As String) As Integer
     Public Const HKEY_CLASSES_ROOT As Integer = &H80000000
+    ' RegSetValue takes only string values.
+    Public Const REG_SZ As Integer = 1
 
     Public Sub RegistraExtension()
-        RegSetValue(HKEY_CLASSES_ROOT, ".shk", 0, "shk", 0)
-        RegSetValue(HKEY_CLASSES_ROOT, "shk", 0, "Ensayo de amortiguadores", 0)
+        RegSetValue(HKEY_CLASSES_ROOT, ".shk", REG_SZ, "shk", 0)
+        RegSetValue(HKEY_CLASSES_ROOT, "shk", REG_SZ, "Ensayo de amortiguadores", 0)
         ' Paths come from the current directory at the moment of the call.
-        RegSetValue(HKEY_CLASSES_ROOT, "shk\DefaultIcon", 0, CurDir() & "\prilavik.ico", 0)
+        RegSetValue(HKEY_CLASSES_ROOT, "shk\DefaultIcon", REG_SZ, CurDir() & "\prilavik.ico", 0)
         ' %1 hands the opened file's path to the program.
-        RegSetValue(HKEY_CLASSES_ROOT, "shk\shell\open\command", 0, CurDir() & "\ShockAnalyzer.exe %1", 0)
+        RegSetValue(HKEY_CLASSES_ROOT, "shk\shell\open\command", REG_SZ, CurDir() & "\ShockAnalyzer.exe %1", 0)
     End Sub
 
     Public Sub DesRegistraExtension()
         RegDeleteKey(HKEY_CLASSES_ROOT, ".shk")
+        ' A key with subkeys is not deleted, so the deepest go first.
+        RegDeleteKey(HKEY_CLASSES_ROOT, "shk\shell\open\command")
+        RegDeleteKey(HKEY_CLASSES_ROOT, "shk\shell\open")
+        RegDeleteKey(HKEY_CLASSES_ROOT, "shk\shell")
+        RegDeleteKey(HKEY_CLASSES_ROOT, "shk\DefaultIcon")
         RegDeleteKey(HKEY_CLASSES_ROOT, "shk")
     End Sub
 
