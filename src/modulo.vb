@@ -444,7 +444,7 @@ ErrorIdioma:
 
     ''' <summary>
     ''' The first line is skipped. The following lines are "name|distance|angle". Input also stops
-    ''' at commas, and the arrays hold at most 21 rows.
+    ''' at commas, and only the first 21 rows are read, as many as the arrays hold.
     ''' </summary>
     Public Sub CargarINIposicion()
         Dim s, c As String
@@ -452,7 +452,7 @@ ErrorIdioma:
         FileOpen(1, CurDir() & "\position.ini", OpenMode.Input)
         i = 0
         Input(1, s)
-        Do While Not (EOF(1))
+        Do While Not (EOF(1)) And i <= UBound(pos_distance)
             Input(1, s)
             parse(s, c, "|")
             frmData.DefInstance.cmbPosition.Items.Add(s)
