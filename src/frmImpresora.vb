@@ -91,6 +91,7 @@ Friend Class frmImpresora
             imagen = Image.FromFile(appdir & "\logo.gif")
             If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             gr.DrawImage(imagen, 0, 0)
+            imagen.Dispose()
             On Error GoTo 0
         End If
 
@@ -107,6 +108,7 @@ Friend Class frmImpresora
         frmMain.DefInstance.DibujaCuadricula(Nothing, False, -1)
         frmMain.DefInstance.DibujaCuadricula(imagen2, True, -1)
         gr.DrawImage(imagen2, LeftCol1, currentY)
+        imagen2.Dispose()
     End Sub
 
     Private Sub Report_Type_Detail(ByRef more_pages As Boolean)
@@ -119,6 +121,7 @@ Friend Class frmImpresora
             imagen = Image.FromFile(appdir & "\logo.gif")
             If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             gr.DrawImage(imagen, 0, 0)
+            imagen.Dispose()
             On Error GoTo 0
         End If
 
@@ -181,6 +184,7 @@ Friend Class frmImpresora
         frmt.Alignment = StringAlignment.Center
         gr.DrawString("[" & str_pos & "/s]", fuente, Brushes.Black, LeftCol1 + imagen2.Width / 2.0, currentY, frmt)
         currentY += salto_linea
+        imagen2.Dispose()
 
         ' page is 1-based and a page shows row page - 1. With 3 rows, pages 1 and 2 ask for more
         ' and page 3 ends the job.

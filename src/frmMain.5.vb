@@ -34,7 +34,7 @@ Partial Friend Class frmMain
 
         Dim fnt As New System.Drawing.Font("Times", 8.25!, FontStyle.Regular)
 
-        If cargando Then Exit Sub
+        If cargando Then g.Dispose() : Exit Sub
         Cursor = Cursors.WaitCursor
 
         If hacer_media() Then
@@ -73,7 +73,7 @@ Partial Friend Class frmMain
             CalcularEscalas()
         End If
         ' A zero scale would make the grid loops below step by 0 and never finish.
-        If escalaX = 0 Then Exit Sub
+        If escalaX = 0 Then g.Dispose() : Cursor = Cursors.Default : Exit Sub
 
         'dibuja lineas de referencia con trazo fino
 
@@ -185,6 +185,7 @@ Partial Friend Class frmMain
         End If
 
         RedibujarGraficas(im, g, dibujar, solo_ensayo_numero_)
+        g.Dispose()
 
         Cursor = Cursors.Default
 

@@ -180,6 +180,8 @@ Partial Friend Class frmMain
 		
 		' Each test has two colours: index 0 for the force line (pr) and index 1 for
 		' position/speed (pa).
+		pr.Dispose()
+		pa.Dispose()
 		pr = New Pen(ColorTranslator.FromOle(ColorCanal(num_ensayo, 0)), grosor)
 		pa = New Pen(ColorTranslator.FromOle(ColorCanal(num_ensayo, 1)), grosor)
 		
@@ -372,6 +374,7 @@ comm_err:
 	Private Sub cmdMenu_8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMenu_8.Click
 		Dim lc As New frmLoadCell
 		lc.ShowDialog()
+		lc.Dispose()
 	End Sub
 	
 	Private Sub cmdMenu_9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMenu_9.Click
@@ -891,6 +894,7 @@ comm_err:
 	Private Sub mnLoadCell_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnLoadCell.Click
 		Dim lc As New frmLoadCell
 		lc.ShowDialog()
+		lc.Dispose()
 	End Sub
 	
 End Class
