@@ -120,7 +120,7 @@ Friend Class frmData
 
 
         relRPM.Value = Int(ch_value(0))
-        relRPM.Value1 = redondeo(ch_value(1), ch_decs(1))
+        relRPM.Value1 = redondeo(ch_value(1) / coef_force, ch_decs(1))
         ' A reading of 1000 or more shows "---" instead of a temperature. Otherwise the value is
         ' raw * coef_temp + offset_temp.
         If ch_value(2) < 1000 Then
@@ -148,9 +148,9 @@ Friend Class frmData
 
             txtPeakRPM.Text = redondeo(max_peak_rpm, 0)
             txtPeakSpeed.Text = redondeo(max_peak_speed, dec_speed)
-            txtPeakCompresion.Text = redondeo(min_peak_force, 0)
+            txtPeakCompresion.Text = redondeo(min_peak_force / coef_force, 0)
 
-            txtPeakExtension.Text = redondeo(max_peak_force, 0)
+            txtPeakExtension.Text = redondeo(max_peak_force / coef_force, 0)
             peak_detected = False
             contador_clear = 30
 

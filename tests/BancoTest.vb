@@ -115,10 +115,10 @@ Public Class BancoTest
         Assert.IsTrue(serie)
     End Sub
 
-    ' A test run: the setup window's gauge follows the bench, Empezar starts recording, the
-    ' samples come in while the running window is shown, Stop ends it and the main window is
-    ' enabled again; the new row holds the results, the test is saved as TEST_001.shk, opens
-    ' again with the same values, and the next name is TEST_002.
+    ' A test run: the setup window's gauge follows the bench in the table's units, Empezar starts
+    ' recording, the samples come in while the running window is shown, Stop ends it and the
+    ' main window is enabled again; the new row holds the results, the test is saved as
+    ' TEST_001.shk, opens again with the same values, and the next name is TEST_002.
     <Test>
     Public Sub Ensayo_GrabaLasMuestrasDelBanco()
         Dim banco = AbrirBanco(Puerto)
@@ -126,13 +126,14 @@ Public Class BancoTest
         Enviar(banco, Identificacion)
         Leer(f)
         Esperar(1.5)
-        Dim aguja As Single
+        Dim aguja, fuerza As Single
         Dim mostradas As Integer
         AlAbrirse("frmData", Sub(d)
                                  Dim fd As frmData = d
-                                 Enviar(banco, Muestra(0, 288))
+                                 Enviar(banco, Muestra(1, 1001).Concat(Muestra(0, 288)).ToArray())
                                  Cuando(Function() fd.relRPM.Value > 0, Sub()
                                                                             aguja = fd.relRPM.Value
+                                                                            fuerza = Val(fd.relRPM.Value1)
                                                                             fd.cmdEmpezar.PerformClick()
                                                                         End Sub)
                              End Sub)
@@ -159,6 +160,8 @@ Public Class BancoTest
         ' The main window takes input again once both dialogs are gone.
         Assert.IsTrue(f.Enabled)
         Assert.AreEqual(200, aguja, 1)
+        ' 10 Kg on the gauge in newtons, as in the table.
+        Assert.AreEqual(98, fuerza, 0.5)
         Assert.AreEqual(356, mostradas)
         Assert.AreEqual(1, f.grd.Rows.Count)
         Assert.AreEqual("TEST_001", f.grd("name", 0).Value)
