@@ -30,11 +30,10 @@ Partial Friend Class frmMain
 
         If im.Width = 0 Or im.Height = 0 Then Exit Sub
 
-        Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(im)
-
         Dim fnt As New System.Drawing.Font("Times", 8.25!, FontStyle.Regular)
 
-        If cargando Then g.Dispose() : Exit Sub
+        If cargando Then Exit Sub
+        Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(im)
         Cursor = Cursors.WaitCursor
 
         If hacer_media() Then

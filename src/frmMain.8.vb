@@ -274,6 +274,10 @@ Partial Friend Class frmMain
         RedibujarGraficas(Nothing, Nothing, False, num_ensayo)
         ' The redraw leaves num_ensayo on the last row.
         num_ensayo = grd.CurrentRow.Index
+        ' The user's settings are restored once the redraw has filled the averaged arrays.
+        modo = lastmodo
+        average = lastav
+        ajustar = lastaj
 
         ReDim vSpeed(test_teeth)
         ReDim vForce(test_teeth)
@@ -289,7 +293,6 @@ Partial Friend Class frmMain
         FileOpen(1, file, OpenMode.Binary, OpenAccess.Write)
         If Err.Number Then
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
-            modo = lastmodo : average = lastav : ajustar = lastaj
             Exit Sub
         End If
         On Error GoTo 0
@@ -302,10 +305,6 @@ Partial Friend Class frmMain
                 vForce(i) = mForce(i) / vueltas_pos(i)
             End If
         Next
-        ' The user's settings are restored once the averaged values are copied.
-        modo = lastmodo
-        average = lastav
-        ajustar = lastaj
         Dim dir As Integer
         For dir = 1 To 2
             Dim ns, pf, nf As Single
