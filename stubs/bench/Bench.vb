@@ -1,7 +1,8 @@
 ' Stand-in for the shock-absorber test bench (a device nobody has here). It speaks the serial
-' protocol that the program's code implies (modulo.vb enviar, frmMain.5.vb tmrReadCommPort_Tick,
-' frmConfiguracion.vb) over standard input and output, and computes what it sends from what it is
-' told: crank rpm and gear teeth give the tooth times, a plain damper model gives the load cell.
+' protocol that the program's code implies (modulo.vb enviar, frmMain.Graficas.vb
+' tmrReadCommPort_Tick, frmConfiguracion.vb) over standard input and output, and computes what it
+' sends from what it is told: crank rpm and gear teeth give the tooth times, a plain damper model
+' gives the load cell.
 ' Run it with its standard input and output joined to a pseudo-terminal, e.g.
 '   socat pty,link=/dev/ttyS1,raw,echo=0 EXEC:"mono Bench.exe"
 ' A file named bench.load in the current directory, holding one integer, puts that static load

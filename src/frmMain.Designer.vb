@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On 
 Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
-#Region "'Windows Form Designer generated code "
+#Region "Windows Form Designer generated code "
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
