@@ -4,10 +4,10 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
 
-    Private n As Integer
-    Private r As Integer
-    Private u As Integer
-    Private q As Integer
+    Private ppx_ant As Integer
+    Private ppy_temp_ant As Integer
+    Private ppy_pos_ant As Integer
+    Private ppy_ant As Integer
 
     ''' <summary>
     ''' Builds the text header for the row at num_ensayo, one "key=value" line per test parameter,

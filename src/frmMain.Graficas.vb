@@ -5,12 +5,10 @@ Partial Friend Class frmMain
 
     Inherits System.Windows.Forms.Form
 
-    Private k As Double
-    Private v As Integer
-    Private w As Integer
-    Private y As Single, aa As Single
-    Private ac As Single, ad As Single, ae As Single, ag As Single
-    Private ah As Short
+    Private contador_pickup As Integer
+    Private angulo_pickup As Single, max_rpm_carrera As Single
+    Private max_speed_carrera As Single, max_force_carrera As Single, min_force_carrera As Single, rpm_ant As Single
+    Private num_byte As Short
 
     Public Sub DibujaCuadricula(Optional ByRef im As Image = Nothing, Optional ByVal dibujar As Boolean = True, Optional ByVal solo_ensayo_numero_ As Integer = -1)
         Dim i As String
@@ -197,8 +195,8 @@ Partial Friend Class frmMain
         Dim dato As Integer, arr() As Byte
         Dim dato_ As String
 
-        ' Any error ends this tick without a message. The next tick continues with whatever ah, ch
-        ' and byt hold.
+        ' Any error ends this tick without a message. The next tick continues with whatever num_byte,
+        ' ch and byt hold.
         Try
             com.Timeout = 1
             While com.Read(1) <> -1
@@ -211,9 +209,9 @@ Partial Friend Class frmMain
                 End If
                 conectado = True
                 ' Each sample arrives as three bytes: a channel byte, then the low byte, then the
-                ' high byte. ah counts which of the three comes next and wraps to 0 after the
+                ' high byte. num_byte counts which of the three comes next and wraps to 0 after the
                 ' third.
-                Select Case ah
+                Select Case num_byte
                     Case 0
                         If arr(0) < 128 Then
                             Select Case arr(0)
@@ -222,18 +220,18 @@ Partial Friend Class frmMain
                                 Case Asc("0"), Asc("1"), Asc("2")
                                     ch = arr(0) - Asc("0")
                                 Case Asc("#") ' comando
-                                    ' Setting ah to -1 makes the increment below leave it at 0.
+                                    ' Setting num_byte to -1 makes the increment below leave it at 0.
                                     ' After a text command or an unknown byte, the next byte is
                                     ' read as a channel byte again, which keeps the framing in
                                     ' step.
-                                    ah = -1
+                                    num_byte = -1
                                     dato_ = Chr(arr(0))
                                     ' A command that the bench leaves unfinished is dropped after a
                                     ' second, and the next byte is read as a channel byte.
                                     Dim fin As Double = DateAndTime.Timer + 1
                                     Do
                                         While com.Read(1) = -1
-                                            If DateAndTime.Timer > fin Then ah = 0 : Exit Sub
+                                            If DateAndTime.Timer > fin Then num_byte = 0 : Exit Sub
                                         End While
                                         If UBound(arr) < 0 Then
                                             Exit Sub
@@ -243,7 +241,7 @@ Partial Friend Class frmMain
                                     Loop Until arr(0) = Asc(vbCr)
                                     ProcesaCadenas(dato_)
                                 Case Else
-                                    ah = -1
+                                    num_byte = -1
                             End Select
                         Else
                             ' A channel byte of 128 or more carries a settings value rather than a
@@ -265,8 +263,8 @@ Partial Friend Class frmMain
                             End If
                         End If
                 End Select
-                ah = ah + 1
-                If ah > 2 Then ah = 0
+                num_byte = num_byte + 1
+                If num_byte > 2 Then num_byte = 0
             End While
         Catch ex As Exception
         End Try
@@ -277,13 +275,13 @@ Partial Friend Class frmMain
         Dim bw As Single
         eco = True
         bw = 5
-        ' w is reloaded to 10 by every pickup sample. After ten samples from other channels with
-        ' no pickup sample, the rpm value and the reference ag drop to 0.
-        If w > 0 Then
-            w -= 1
-            If w = 0 Then
+        ' contador_pickup is reloaded to 10 by every pickup sample. After ten samples from other
+        ' channels with no pickup sample, the rpm value and the reference rpm_ant drop to 0.
+        If contador_pickup > 0 Then
+            contador_pickup -= 1
+            If contador_pickup = 0 Then
                 ch_value(0) = 0
-                ag = 0
+                rpm_ant = 0
             End If
         End If
         ch_raw(ch) = dato
@@ -305,43 +303,41 @@ Partial Friend Class frmMain
                     rpm_value = 60 / valor / gear_teeth
                 End If
 
-                If rpm_value > aa Then
-                    aa = rpm_value
+                If rpm_value > max_rpm_carrera Then
+                    max_rpm_carrera = rpm_value
                 End If
-                y = y + inc_ang
+                angulo_pickup = angulo_pickup + inc_ang
 
                 ' detecto el cambio de sentido para actualizar el angulo y las vueltas
-                v = v + 1
                 ' A reading below two thirds of the last accepted rpm is taken as a change of
-                ' direction. For example, with ag at 300, any value under 200 resets the angle and
-                ' closes the peak record for that stroke. ag is only updated by readings above
-                ' this threshold.
-                If rpm_value < ag / 1.5 Then
-                    y = AnguloInicial()
+                ' direction. For example, with rpm_ant at 300, any value under 200 resets the angle
+                ' and closes the peak record for that stroke. rpm_ant is only updated by readings
+                ' above this threshold.
+                If rpm_value < rpm_ant / 1.5 Then
+                    angulo_pickup = AnguloInicial()
                     ' Peaks are latched when none are stored yet, or when this stroke reached a
                     ' higher speed than the stored one.
-                    If peak_max = 0 Or max_peak_speed < ac Then
+                    If peak_max = 0 Or max_peak_speed < max_speed_carrera Then
                         peak_detected = True
-                        max_peak_rpm = aa
-                        max_peak_speed = ac
-                        max_peak_force = ad
-                        min_peak_force = ae
+                        max_peak_rpm = max_rpm_carrera
+                        max_peak_speed = max_speed_carrera
+                        max_peak_force = max_force_carrera
+                        min_peak_force = min_force_carrera
                     End If
-                    aa = 0
-                    ac = 0
-                    ad = 0
-                    ae = 0
-                    v = 0
+                    max_rpm_carrera = 0
+                    max_speed_carrera = 0
+                    max_force_carrera = 0
+                    min_force_carrera = 0
                 Else
-                    ag = rpm_value
+                    rpm_ant = rpm_value
                     ch_value(ch) = rpm_value
                 End If
-                speed_value = CalculaVelocidad(rpm_value, y)
-                If speed_value > ac Then
-                    ac = speed_value
+                speed_value = CalculaVelocidad(rpm_value, angulo_pickup)
+                If speed_value > max_speed_carrera Then
+                    max_speed_carrera = speed_value
                 End If
 
-                w = 10
+                contador_pickup = 10
             Case 1, 2
                 If ch = 1 Then
                     ' The zero offset and inversion apply to the raw unsigned reading, before the
@@ -356,11 +352,11 @@ Partial Friend Class frmMain
                 If dato > 32767 Then dato -= 65536
                 valor = (dato * ch_scale(ch))
                 If ch = 1 Then
-                    If valor > ad Then
-                        ad = valor
+                    If valor > max_force_carrera Then
+                        max_force_carrera = valor
                     End If
-                    If valor < ae Then
-                        ae = valor
+                    If valor < min_force_carrera Then
+                        min_force_carrera = valor
                     End If
                 Else
                     ' Channel 2 is smoothed with weight bw: an old value of 30 and a new one of 36

@@ -434,7 +434,7 @@ comm_err:
 		Dim pos_calculada As Double
 		
 		If primero Then
-			ab = 0
+			incremento_ant = 0
 			ang_leido = AnguloInicial()
 			pos = 1
 		End If
@@ -462,7 +462,7 @@ comm_err:
 		If offset_temp > 0 Then temp = temp - 30
 		
 		' search if new engine turn is beginning
-		If angulo_incremento > ab * 1.5 And ab > 0 And pos > 5 Then
+		If angulo_incremento > incremento_ant * 1.5 And incremento_ant > 0 And pos > 5 Then
 			vueltas = vueltas + 1
 			
 			ang_leido = AnguloInicial()
@@ -473,16 +473,16 @@ comm_err:
 				pos = 0
 			End If
 		Else
-			' No turn start, so advance one tooth. ab only changes here and at the first sample,
-			' so it always holds the last increment that was not a turn start.
+			' No turn start, so advance one tooth. incremento_ant only changes here and at the first
+			' sample, so it always holds the last increment that was not a turn start.
 			ang_leido = ang_leido + inc_ang
-			ab = angulo_incremento
+			incremento_ant = angulo_incremento
 		End If
 		
 		' test_delay is turned into an angle. Delay divided by the time per tooth gives a number
 		' of teeth, which is multiplied by the angle per tooth. Example: 0.001 / 0.002 * 0.1047 =
 		' 0.0524 rad subtracted.
-		angulo_compensado = ang_leido - test_delay * inc_ang / ab
+		angulo_compensado = ang_leido - test_delay * inc_ang / incremento_ant
 		
 		' compensate angle if necessary
 		
@@ -502,9 +502,10 @@ comm_err:
 		' calculate speed
 		force = force / coef_force
 		' Speed is the change in position over this sample's time increment. The first sample and
-		' a zero increment give 0, so there is no division by zero and no jump from z = 0.
+		' a zero increment give 0, so there is no division by zero and no jump from
+		' posicion_ant = 0.
 		If angulo_incremento > 0 And Not primero Then
-			speed = -(pos_calculada - z) / angulo_incremento / coef_speed
+			speed = -(pos_calculada - posicion_ant) / angulo_incremento / coef_speed
 			
 			' comprobar_limites may run again at 476 for the same sample; it only raises maxima,
 			' so a repeat changes nothing.
@@ -516,8 +517,8 @@ comm_err:
 		End If
 		
 		
-		' z keeps this position so the next sample can compute its speed.
-		z = pos_calculada
+		' posicion_ant keeps this position so the next sample can compute its speed.
+		posicion_ant = pos_calculada
 		
 		'determinamos el valor de X
 		elejir_valor_X()
@@ -560,9 +561,6 @@ comm_err:
 		contador = contador + 1
 		' Channel 0 holds the time per tooth, so summing it gives elapsed test time.
 		tiempo = tiempo + angulo_incremento ' tiempo transcurrido
-		
-		t = k
-		k = speed
 		
 		primero = False
 		
@@ -607,7 +605,7 @@ comm_err:
 	Private Sub dibuja_linea(ByVal gr As Graphics, ByVal primero As Boolean)
 		Dim comp As Boolean
 		Dim ppx As Integer
-		Dim ppx_temp As Integer
+		Dim ppy_temp As Integer
 		Dim ppy, ppy_pos As Integer
 		
 		comp = angulo_compensado Mod (2 * PI) > PI
@@ -618,13 +616,13 @@ comm_err:
 		ppy = oy - force * escala_celula
 		ppy_pos = oy - IIf(modo = 3, position, speed) * escala_pos
 		
-		ppx_temp = oy - temp * escala_temp
+		ppy_temp = oy - temp * escala_temp
 		
 		If Not primero Then
 			' The position/speed trace is drawn only in the time modes 3 and 4.
 			If modo = 3 Or modo = 4 Then
 				
-				If comp Then gr.DrawLine(pa, n, u, ppx, ppy_pos)
+				If comp Then gr.DrawLine(pa, ppx_ant, ppy_pos_ant, ppx, ppy_pos)
 				If ver_puntos <> 0 Then
 					gr.DrawEllipse(pa, ppx - 3, ppy_pos - 3, 6, 6)
 					gr.DrawString(Format(canal.GetValue(contador, 0) * 1000, "0.0"), Me.Font, Brushes.LightBlue, ppx, ppy_pos)
@@ -632,22 +630,22 @@ comm_err:
 			End If
 			If comp And Me.chkThermocouple.Checked Then
 				' Trace of Temperature
-				gr.DrawLine(py, n, r, ppx, ppx_temp)
+				gr.DrawLine(py, ppx_ant, ppy_temp_ant, ppx, ppy_temp)
 			End If
-			If comp Then gr.DrawLine(pr, n, q, ppx, ppy)
+			If comp Then gr.DrawLine(pr, ppx_ant, ppy_ant, ppx, ppy)
 			
 			If ver_puntos <> 0 Then
-				gr.DrawEllipse(pr, n - 3, q - 3, 6, 6)
-				gr.DrawString(pos, Me.Font, Brushes.LightBlue, n, q)
+				gr.DrawEllipse(pr, ppx_ant - 3, ppy_ant - 3, 6, 6)
+				gr.DrawString(pos, Me.Font, Brushes.LightBlue, ppx_ant, ppy_ant)
 			End If
 		End If
 		
 		' The previous point is stored even when nothing was drawn, so the next segment always
 		' starts at this sample.
-		u = ppy_pos
-		n = ppx
-		q = ppy
-		r = ppx_temp
+		ppy_pos_ant = ppy_pos
+		ppx_ant = ppx
+		ppy_ant = ppy
+		ppy_temp_ant = ppy_temp
 	End Sub
 	
 	

@@ -1,8 +1,6 @@
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Dim t As Double
-
 #Region "Formulario"
     Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         If Me.Visible = False Then Exit Sub

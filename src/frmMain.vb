@@ -59,7 +59,7 @@ Partial Friend Class frmMain
     Dim ay, oy As Single 'origen de y
 	Dim pos As Long
 	Dim ang_leido,angulo_compensado As Double
-	Dim ab, z As Double
+	Dim incremento_ant, posicion_ant As Double
 
 	''' <summary>
 	''' A zoom of 1 with zero offsets shows the plot unscaled and unshifted at start-up.
