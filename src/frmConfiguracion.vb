@@ -296,12 +296,12 @@ Friend Class frmConfiguracion
     Private Sub cmbOffset_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbOffset.SelectedIndexChanged
         If cargando Then
         Else
-            Dim signo As Long
-            signo = Val(cmbOffset.SelectedItem)
+            Dim valor As Long
+            valor = Val(cmbOffset.SelectedItem)
             ' The bench takes the offset as one unsigned byte, so negative steps are sent in two's
             ' complement. For example, -3 becomes 256 - 3 = 253, and +3 stays 3.
-            If signo < 0 Then signo = 256 + signo
-            enviar("T", signo)
+            If valor < 0 Then valor = 256 + valor
+            enviar("T", valor)
         End If
     End Sub
 End Class

@@ -8,7 +8,7 @@ Friend Class frmData
 	' Esta variable la utilizamos para limpiar el
 	' marcador de los valores pico del testeo cada 3 segundos.
 	Dim contador_clear As Integer
-	Dim h As Integer
+	Dim contador_run As Integer
 
 	Public Sub New()
 		MyBase.New()
@@ -156,10 +156,10 @@ Friend Class frmData
 
         End If
         ' This re-sends "R" every 11 ticks, about 1.1 s at the default interval.
-        h = h + 1
-        If h > 10 Then
+        contador_run = contador_run + 1
+        If contador_run > 10 Then
             Run_mode()
-            h = 0
+            contador_run = 0
         End If
 	End Sub
 

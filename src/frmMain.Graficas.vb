@@ -11,7 +11,7 @@ Partial Friend Class frmMain
     Private num_byte As Short
 
     Public Sub DibujaCuadricula(Optional ByRef im As Image = Nothing, Optional ByVal dibujar As Boolean = True, Optional ByVal solo_ensayo_numero_ As Integer = -1)
-        Dim i As String
+        Dim unidad As String
 
         Dim sf As New System.Drawing.StringFormat
         sf.Alignment = StringAlignment.Far
@@ -106,13 +106,13 @@ Partial Friend Class frmMain
 
             Select Case modo
                 Case 0
-                    i = str_pos
+                    unidad = str_pos
                 Case 1, 2
-                    i = str_speed
+                    unidad = str_speed
                 Case 3, 4
-                    i = "s"
+                    unidad = "s"
             End Select
-            g.DrawString(i, fnt, Brushes.Green, ox, oy + 10)
+            g.DrawString(unidad, fnt, Brushes.Green, ox, oy + 10)
 
         End If
 
@@ -193,7 +193,7 @@ Partial Friend Class frmMain
 
         Static ch As Short, byt As Byte
         Dim dato As Integer, arr() As Byte
-        Dim dato_ As String
+        Dim comando As String
 
         ' Any error ends this tick without a message. The next tick continues with whatever num_byte,
         ' ch and byt hold.
@@ -225,7 +225,7 @@ Partial Friend Class frmMain
                                     ' read as a channel byte again, which keeps the framing in
                                     ' step.
                                     num_byte = -1
-                                    dato_ = Chr(arr(0))
+                                    comando = Chr(arr(0))
                                     ' A command that the bench leaves unfinished is dropped after a
                                     ' second, and the next byte is read as a channel byte.
                                     Dim fin As Double = DateAndTime.Timer + 1
@@ -237,9 +237,9 @@ Partial Friend Class frmMain
                                             Exit Sub
                                         End If
                                         arr = com.InputStream
-                                        dato_ = dato_ & Chr(arr(0))
+                                        comando = comando & Chr(arr(0))
                                     Loop Until arr(0) = Asc(vbCr)
-                                    ProcesaCadenas(dato_)
+                                    ProcesaCadenas(comando)
                                 Case Else
                                     num_byte = -1
                             End Select
@@ -452,16 +452,16 @@ Partial Friend Class frmMain
                     If hacer_media() Then
 
                         ' posiciones multiples
-                        Dim y As Double, pispos As Boolean, numpos As Integer
-                        y = AnguloInicial()
+                        Dim angulo As Double, comp As Boolean, numpos As Integer
+                        angulo = AnguloInicial()
                         If vueltas > 0 Then
                             For pos = 0 To test_teeth - 1
 
                                 ' The half of the turn (angle mod 2π above π) decides whether the
                                 ' point belongs to compression or extension. Only the checked
                                 ' halves are drawn.
-                                pispos = (y Mod 6.28318530717958 > 3.14159265358979)
-                                If (pispos And optComp.Checked) Or (Not pispos And optExt.Checked) Then
+                                comp = (angulo Mod 6.28318530717958 > 3.14159265358979)
+                                If (comp And optComp.Checked) Or (Not comp And optExt.Checked) Then
 
                                     ' The last tooth reuses the averages of tooth 0, which closes
                                     ' the averaged curve.
@@ -495,7 +495,7 @@ Partial Friend Class frmMain
 
                                 End If
 
-                                y += inc_ang
+                                angulo += inc_ang
                             Next pos
                         End If
 
@@ -565,7 +565,7 @@ Partial Friend Class frmMain
     End Sub
 
     Private Sub CargarEnsayo(ByRef filename As String)
-        Dim p As Integer, dir1 As String, nombre As String = filename, fin As String, valor As String, a As Byte
+        Dim p As Integer, dir1 As String, nombre As String = filename, linea As String, valor As String, a As Byte
 
         Dim r As System.Windows.Forms.DataGridViewRow
 
@@ -613,13 +613,13 @@ Partial Friend Class frmMain
                 FileGet(1, a)
 
                 If a <> 10 And a <> 13 Then
-                    fin = fin + Chr(a)
+                    linea = linea + Chr(a)
                 Else
-                    parse(fin, valor, "=")
-                    fin = LCase(fin)
-                    If fin <> "" Then
+                    parse(linea, valor, "=")
+                    linea = LCase(linea)
+                    If linea <> "" Then
 
-                        Select Case fin
+                        Select Case linea
                             Case "max_time"
                                 r.Cells("Time").Value = valor
                             Case "max_speed"
@@ -667,7 +667,7 @@ Partial Friend Class frmMain
                         End Select
 
                     End If
-                    fin = ""
+                    linea = ""
                 End If
             End While
 

@@ -219,12 +219,12 @@ Partial Friend Class frmMain
 
     Public Sub mnGuardarComo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnGuardarComo.Click
         Dim p As Short
-        Dim cional As SaveFileDialog
+        Dim dialogo As SaveFileDialog
         Dim name As String
 
         If ensayos.Count = 0 Then Exit Sub
-        cional = New SaveFileDialog
-        With cional
+        dialogo = New SaveFileDialog
+        With dialogo
             num_ensayo = grd.CurrentRow.Index
 
             .FileName = grd.CurrentRow.Cells("name").Value
@@ -502,10 +502,10 @@ Partial Friend Class frmMain
     End Sub
     Public Sub mnAbrir_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnAbrir.Click
         Dim s, f As String
-        Dim cional As OpenFileDialog
+        Dim dialogo As OpenFileDialog
 
-        cional = New OpenFileDialog
-        With cional
+        dialogo = New OpenFileDialog
+        With dialogo
             .FileName = ""
             .DefaultExt = "*.shk"
             .Title = msg(56)
@@ -515,8 +515,8 @@ Partial Friend Class frmMain
             On Error GoTo cancel_abrir
             .ShowDialog()
             On Error GoTo 0
-            If cional.FileName = "" Then Exit Sub
-            CargarGrupo(cional.FileNames)
+            If dialogo.FileName = "" Then Exit Sub
+            CargarGrupo(dialogo.FileNames)
         End With
         Exit Sub
 cancel_abrir:

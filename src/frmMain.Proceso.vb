@@ -19,7 +19,7 @@ Partial Friend Class frmMain
 	Public Sub GuardarINI()
 		
 		Dim c As String
-		Dim num_col As System.Windows.Forms.DataGridViewColumn
+		Dim columna As System.Windows.Forms.DataGridViewColumn
 		Dim i As Short
 		
 		' While data is loading the settings are not saved, so half-filled state is never stored.
@@ -73,9 +73,9 @@ Partial Friend Class frmMain
 			SaveSetting("ShockAnalyzer", "channels", "ch0" & i & "_decs", Str(ch_decs(i)))
 		Next 
 		
-		For	Each num_col In Me.grd.Columns
+		For	Each columna In Me.grd.Columns
 			' A hidden column is stored as width 0 whatever its real width.
-			SaveSetting("ShockAnalyzer", "columns", num_col.Name, IIf(num_col.Visible, num_col.Width, 0))
+			SaveSetting("ShockAnalyzer", "columns", columna.Name, IIf(columna.Visible, columna.Width, 0))
 		Next 
 		
 	End Sub
@@ -293,28 +293,28 @@ comm_err:
 	'|  - Salidas    : -                                                                          |
 	'|  - Modificado : -                                                                          |
 	'|____________________________________________________________________________________________|
-	Private Sub Cambiar_dir(ByRef dir_Renamed As String)
+	Private Sub Cambiar_dir(ByRef directorio As String)
 		
 		Dim cont As Short
 		
 		' At most two tries: the given folder, then the C:\TMP\ fallback once the first ChDir
 		' fails. If both fail, ruta ends up empty.
 		For cont = 1 To 2
-			If dir_Renamed = "" Then
-				dir_Renamed = "C:\TMP\" 'directorio en el que guardamos los archivos
+			If directorio = "" Then
+				directorio = "C:\TMP\" 'directorio en el que guardamos los archivos
 				On Error Resume Next
 				' Errors are ignored, for example when the folder already exists.
-				MkDir(dir_Renamed)
+				MkDir(directorio)
 				On Error GoTo 0
 			End If
 			
 			On Error Resume Next
-			ChDir(dir_Renamed)
+			ChDir(directorio)
 			If Err.Number <> 0 Then
 				MsgBox(Err.Description, vbInformation)
 				' Clearing the path makes the next pass use the fallback. ByRef passes it back to
 				' the caller.
-				dir_Renamed = ""
+				directorio = ""
 			Else
 				Exit For
 			End If
@@ -322,8 +322,8 @@ comm_err:
 		Next cont
 		
 		'guardamos la ruta y el nombre de la prueba
-		ruta = dir_Renamed
-		Me.Text = "ShockAnalyzer. V1.5  " & dir_Renamed
+		ruta = directorio
+		Me.Text = "ShockAnalyzer. V1.5  " & directorio
 	End Sub
 	
 	'|CURVA DBLCLICK |_____________________________________________________________________________
@@ -412,24 +412,24 @@ comm_err:
 	
 	Private Function EnsayoVacio() As Boolean
 		Dim n As Integer
-		Dim x, maximo As Single
+		Dim suma, maximo As Single
 		
 		EnsayoVacio = False
 		
 		For n = 1 To test_length
-			x += canal.GetValue(n, 0)
+			suma += canal.GetValue(n, 0)
 			If canal.GetValue(n, 0) > maximo Then maximo = canal.GetValue(n, 0)
 		Next n
 		
 		' A test counts as empty when its mean channel-0 value is under 20% of its peak. Example:
 		' 100 samples with a peak of 10 need a sum under 200. Sample 0 is not counted.
-		If x < maximo * test_length * 0.2 Then EnsayoVacio = True
+		If suma < maximo * test_length * 0.2 Then EnsayoVacio = True
 	End Function
 	
 	
 	' convierte los datos del canal de cada ensayo en valores utiles para dibujar las curvas
 	Public Sub proceso(Optional ByVal im As Image = Nothing, Optional ByVal gr As Graphics = Nothing, Optional ByVal dibujar As Boolean = True)
-		Dim b As Boolean
+		Dim repetido As Boolean
 		Dim angulo_incremento As Double
 		Dim pos_calculada As Double
 		
@@ -453,7 +453,7 @@ comm_err:
 		If contador > 0 And average = False Then
 			If canal.GetValue(contador, 1) = canal.GetValue(contador - 1, 1) Then
 				dibujar = False
-				b = True
+				repetido = True
 			End If
 		End If
 		
@@ -544,7 +544,7 @@ comm_err:
 		' of being drawn.
 		If hacer_media Then
 			
-			If pos <= test_teeth And Not primero And Not b Then
+			If pos <= test_teeth And Not primero And Not repetido Then
 				mSpeed(pos) = mSpeed(pos) + speed
 				mForce(pos) = mForce(pos) + force
 				mPos(pos) = mPos(pos) + position
@@ -856,7 +856,7 @@ comm_err:
 	'|____________________________________________________________________________________________|
 	Private Sub actualiza_cursor(ByVal x As Integer)
 		Dim posy As Integer
-		Dim indexx As Single
+		Dim valor_x As Single
 		Dim value As Single
 		
 		If Not Me.panel.Visible Then
@@ -867,9 +867,9 @@ comm_err:
 		Me.panel.Left = x
 		' Inverse of ppx = valorX * escalaX + ox. Example: x = 250, ox = 50, escalaX = 2 gives
 		' 100.
-		indexx = (x - ox) / escalaX
+		valor_x = (x - ox) / escalaX
 		
-		Me.lblCursor.Text = "X=" & Format(indexx, "0.0") & " deg" & vbNewLine & _
+		Me.lblCursor.Text = "X=" & Format(valor_x, "0.0") & " deg" & vbNewLine & _
 		"y=" & Format(value, "0.0")
 		
 		Me.lblCursor.Top = posy + Me.curva.Top

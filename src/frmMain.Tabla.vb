@@ -204,18 +204,18 @@ Partial Friend Class frmMain
     End Sub
 
     Private Function ComprobarCambios(Optional ByVal selected As Integer = -1) As Boolean
-        Dim show_msg As Integer
-        If selected >= 0 Then show_msg = selected Else show_msg = 0
+        Dim fila As Integer
+        If selected >= 0 Then fila = selected Else fila = 0
 
         ' With selected given, only that row is checked and the loop returns after it. Cancel
         ' stops the whole check with False.
-        For show_msg = show_msg To grd.Rows.Count - 1
-            If grd("changed", show_msg).Value <> "" Then
-                Dim result As Integer = MsgBox(Replace(msg(119), "%", grd.Item("name", show_msg).Value), MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question)
+        For fila = fila To grd.Rows.Count - 1
+            If grd("changed", fila).Value <> "" Then
+                Dim result As Integer = MsgBox(Replace(msg(119), "%", grd.Item("name", fila).Value), MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question)
                 If result = vbCancel Then
                     Return False
                 ElseIf result = vbYes Then
-                    num_ensayo = show_msg
+                    num_ensayo = fila
                     GuardarEnsayo()
                 End If
             End If
@@ -305,24 +305,24 @@ Partial Friend Class frmMain
         Next
         Dim dir As Integer
         For dir = 1 To 2
-            Dim ns, pf, nf As Single
+            Dim speed_ant, force_interpolada, force_ant As Single
             i = 0
             If dir = 1 Then
                 FilePut(1, "SPEED" & vbTab & "FORCE (" & msg(143) & ")" & vbCrLf)
                 ' Moves to where the speed turns from zero or negative to positive, the start of
                 ' the first direction.
-                Do While Not (ns <= 0 And vSpeed(i) > 0) And i < test_teeth
-                    ns = vSpeed(i)
-                    nf = vForce(i)
+                Do While Not (speed_ant <= 0 And vSpeed(i) > 0) And i < test_teeth
+                    speed_ant = vSpeed(i)
+                    force_ant = vForce(i)
                     i = i + 1
                 Loop
             Else
                 FilePut(1, "SPEED" & vbTab & "FORCE (" & msg(144) & ")" & vbCrLf)
                 ' Moves to where the speed turns from positive to zero or negative, the start of
                 ' the second direction.
-                Do While Not (ns > 0 And vSpeed(i) <= 0) And i < test_teeth
-                    ns = vSpeed(i)
-                    nf = vForce(i)
+                Do While Not (speed_ant > 0 And vSpeed(i) <= 0) And i < test_teeth
+                    speed_ant = vSpeed(i)
+                    force_ant = vForce(i)
                     i = i + 1
                 Loop
             End If
@@ -331,15 +331,15 @@ Partial Friend Class frmMain
             Dim f As Single
 
             vueltas = 0
-            nf = 0 : ns = 0
+            force_ant = 0 : speed_ant = 0
             ' Target speeds are read in order and stop at the first value that is not positive.
             Do While x < speed_data.GetLength(0) AndAlso speed_data(x) > 0
                 ' For the second direction the speed is negated so targets are compared as
                 ' positive values. The index wraps from test_teeth back to 1, and two wraps mean
                 ' the target is never reached.
                 Do While IIf(dir = 1, vSpeed(i), -vSpeed(i)) < speed_data(x) And vueltas < 2
-                    ns = vSpeed(i)
-                    nf = vForce(i)
+                    speed_ant = vSpeed(i)
+                    force_ant = vForce(i)
                     i = i + 1
                     If i > test_teeth Then
                         i = 1
@@ -347,11 +347,11 @@ Partial Friend Class frmMain
                     End If
                 Loop
                 If vueltas = 2 Then Exit Do
-                ' Linear interpolation between the previous and current point. Example: ns = 10,
-                ' speed 20, target 15 gives f = 0.5; forces 100 and 200 give 150.
-                f = (speed_data(x) - Math.Abs(ns)) / Math.Abs(vSpeed(i) - ns)
-                pf = (vForce(i) - nf) * f + nf
-                FilePut(1, speed_data(x) & vbTab & pf & vbTab)
+                ' Linear interpolation between the previous and current point. Example:
+                ' speed_ant = 10, speed 20, target 15 gives f = 0.5; forces 100 and 200 give 150.
+                f = (speed_data(x) - Math.Abs(speed_ant)) / Math.Abs(vSpeed(i) - speed_ant)
+                force_interpolada = (vForce(i) - force_ant) * f + force_ant
+                FilePut(1, speed_data(x) & vbTab & force_interpolada & vbTab)
                 FilePut(1, vbCrLf)
                 x = x + 1
             Loop

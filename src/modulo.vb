@@ -571,7 +571,7 @@ ErrorIdioma:
     Public Function ActualizarFrecuencia(ByVal velocidad As Single, ByVal stroke As Single) As Single
 
         Dim f As Single
-        Dim val As Long
+        Dim valor As Long
         f = (velocidad) / (stroke * pi) * 60
         ' A zero stroke gives a non-finite Single here rather than an exception, so f is replaced
         ' afterwards.
@@ -582,9 +582,9 @@ ErrorIdioma:
         Else
             ' Open loop scales f to the drive's 0..1023 range. Example: f 100 with vsd_maxrpm 1000
             ' gives 102.
-            val = (f) / vsd_maxrpm * 1023
-            If val > 1023 Then val = 1023
-            enviar("O", val)
+            valor = (f) / vsd_maxrpm * 1023
+            If valor > 1023 Then valor = 1023
+            enviar("O", valor)
         End If
         Return f
     End Function
