@@ -210,14 +210,14 @@ Friend Class frmData
         If KeyCode = System.Windows.Forms.Keys.Escape Then
             Me.Close()
         End If
-        ' 116 is F5 and starts the test, the same as cmdEmpezar. KeyPreview lets the form see the
-        ' key before the focused control.
-        If KeyCode = 116 Then
+        ' F5 starts the test, the same as cmdEmpezar. KeyPreview lets the form see the key before
+        ' the focused control.
+        If KeyCode = Keys.F5 Then
             cmdEmpezar_Click(cmdEmpezar, New System.EventArgs())
         End If
 
         ' Enter moves focus to the next control.
-        If KeyCode = 13 Then  'if enter was pressed
+        If KeyCode = Keys.Enter Then
             System.Windows.Forms.SendKeys.Send(vbTab)
         End If
     End Sub
@@ -253,7 +253,7 @@ Friend Class frmData
         test_teeth = gear_teeth
         ' This is 2π divided by the tooth count. For example, 60 teeth gives about 0.1047 rad per
         ' tooth.
-        inc_ang = 6.28318530717958 / test_teeth
+        inc_ang = 2 * pi / test_teeth
         test_conrod = gear_conrod
 
         test_direction = direction

@@ -160,8 +160,8 @@ Friend Class frmImpresora
 
         currentY += salto_linea
         ' modo selects which graph the main form draws; this value pairs with the displacement
-        ' title and 2 with the speed title.
-        modo = False
+        ' title and mode.FV with the speed title.
+        modo = mode.FP
         frmMain.DefInstance.DibujaCuadricula(Nothing, False, fila)
         frmMain.DefInstance.DibujaCuadricula(imagen2, True, fila)
         gr.DrawImage(imagen2, LeftCol1, currentY)
@@ -176,7 +176,7 @@ Friend Class frmImpresora
         gr.DrawString("Force vs Speed", fuente, Brushes.Black, LeftCol1 + imagen2.Width, currentY, frmt)
 
         currentY += salto_linea
-        modo = 2
+        modo = mode.FV
         frmMain.DefInstance.DibujaCuadricula(Nothing, False, fila)
         frmMain.DefInstance.DibujaCuadricula(imagen2, True, fila)
         gr.DrawImage(imagen2, LeftCol1, currentY)

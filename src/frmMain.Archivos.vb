@@ -89,7 +89,7 @@ Partial Friend Class frmMain
                 Next
                 x = x + 1
                 y = y + 1
-            Loop While y <= 2
+            Loop While y <= maxCanales
         Next
         estado.Panels(2).Text = msg(80)
         FileClose(1)
@@ -131,7 +131,7 @@ L0: MsgBox(msg(66), MsgBoxStyle.Exclamation)
             Next
             x = x + 1
             y = y + 1
-        Loop While y <= 2
+        Loop While y <= maxCanales
         ' Clearing "changed" marks the row as saved.
         r.Cells("changed").Value = ""
         estado.Panels(2).Text = msg(80)
@@ -160,7 +160,7 @@ L0: MsgBox(msg(66), MsgBoxStyle.Exclamation)
         r = grd.Rows(grd.Rows.Count - 1)
         ' Three channels, indexes 0..2, each of maxLength * gear_teeth + 2 samples. The values
         ' read in CargarINI only size tests added after them.
-        canal = New Single(maxLength * gear_teeth + 1, 2) {}
+        canal = New Single(maxLength * gear_teeth + 1, maxCanales) {}
         ensayos.Add(canal)
         ' cargando is held True while the cells are filled, marking these writes as loading rather
         ' than user edits.
@@ -222,11 +222,11 @@ L0: MsgBox(msg(66), MsgBoxStyle.Exclamation)
         report_type = Val(GetSetting("ShockAnalyzer", "main", "report_type", 1))
         Dim tx As String = GetSetting("ShockAnalyzer", "main", "optionx", "FP")
         ' An unknown value checks no radio button and leaves modo unchanged.
-        If tx = "FP" Then optX_FP.Checked = True : modo = 0
-        If tx = "FVP" Then optX_FVP.Checked = True : modo = 1
-        If tx = "FV" Then optX_FV.Checked = True : modo = 2
-        If tx = "FPT" Then optX_FPT.Checked = True : modo = 3
-        If tx = "FVT" Then optX_FVT.Checked = True : modo = 4
+        If tx = "FP" Then optX_FP.Checked = True : modo = mode.FP
+        If tx = "FVP" Then optX_FVP.Checked = True : modo = mode.FVP
+        If tx = "FV" Then optX_FV.Checked = True : modo = mode.FV
+        If tx = "FPT" Then optX_FPT.Checked = True : modo = mode.FPT
+        If tx = "FVT" Then optX_FVT.Checked = True : modo = mode.FVT
         chkAverage.Checked = Val(GetSetting("ShockAnalyzer", "main", "average", 0))
         chkWidth.Checked = Val(GetSetting("ShockAnalyzer", "main", "adjust", 0))
         ' The text converts to Boolean: "0" gives False and any other number gives True.

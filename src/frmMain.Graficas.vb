@@ -42,14 +42,14 @@ Partial Friend Class frmMain
 
         ' Modes 0 and 2 put the origin in the middle, so negative X values are drawn to the left.
         ' The other modes start X at the left margin ml.
-        If modo = 0 Or modo = 2 Then
+        If modo = mode.FP Or modo = mode.FV Then
             ox = CInt(im.Width / 2)
         Else
             ox = ml
         End If
         ax = im.Width - ox - ml
 
-        If modo = 3 Or modo = 4 Then
+        If modo = mode.FPT Or modo = mode.FVT Then
             ox += offsetx * escalaX
         End If
         oy = im.Height / 2 + (offsety * escala_celula)
@@ -80,7 +80,7 @@ Partial Friend Class frmMain
         Dim ix As Single, conta As Double, pos_ini As Integer, pos_fin As Integer
         ' With ajustar on in modes 1 and 2, the X scale is recomputed for every pass in
         ' RedibujarGraficas, so no fixed X grid is drawn here.
-        If Not ajustar Or (modo <> 2 And modo <> 1) Then
+        If Not ajustar Or (modo <> mode.FV And modo <> mode.FVP) Then
 
             conta = 0
             If dibujar Then
@@ -88,7 +88,7 @@ Partial Friend Class frmMain
                 pos_fin = ax
                 ' In modes 1 and 4, the grid runs over screen x from 0 to ax, and labels count
                 ' from the left edge rather than from ox.
-                If modo = 4 Or modo = 1 Then
+                If modo = mode.FVT Or modo = mode.FVP Then
                     pos_ini = 0 - ox
                     pos_fin = ax - ox
                 End If
@@ -96,7 +96,7 @@ Partial Friend Class frmMain
                     g.DrawLine(pv, ix + ox, 0, ix + ox, im.Height) 'línea vertical de trazo fino
 
                     g.DrawString(redondeo(conta, dec_speed), fnt, Brushes.Green, ix + ox, oy)
-                    If modo = 0 Or modo = 2 Then
+                    If modo = mode.FP Or modo = mode.FV Then
                         g.DrawLine(pv, ox - ix, 0, ox - ix, im.Height)
                         g.DrawString(redondeo(-conta, dec_speed), fnt, Brushes.Green, ox - ix, oy)
                     End If
@@ -105,11 +105,11 @@ Partial Friend Class frmMain
             End If
 
             Select Case modo
-                Case 0
+                Case mode.FP
                     unidad = str_pos
-                Case 1, 2
+                Case mode.FVP, mode.FV
                     unidad = str_speed
-                Case 3, 4
+                Case mode.FPT, mode.FVT
                     unidad = "s"
             End Select
             g.DrawString(unidad, fnt, Brushes.Green, ox, oy + 10)
@@ -141,7 +141,7 @@ Partial Friend Class frmMain
 
             Dim br As Brush
 
-            If modo = 3 Or modo = 4 Then
+            If modo = mode.FPT Or modo = mode.FVT Then
 
                 If imprimiendo Then
                     br = Brushes.DarkOrange
@@ -156,7 +156,7 @@ Partial Friend Class frmMain
                     End If
                     conta += salto_pos
                 Next ix
-                g.DrawString(IIf(modo = 4, str_speed, str_pos), fnt, br, im.Width - 10, oy - 7, sf)
+                g.DrawString(IIf(modo = mode.FVT, str_speed, str_pos), fnt, br, im.Width - 10, oy - 7, sf)
 
                 If chkThermocouple.Checked Then
                     br = Brushes.Yellow
@@ -298,7 +298,7 @@ Partial Friend Class frmMain
                 If dato > 0 Then
                     ' Worked example: dato 11520 gives valor 0.1, and with gear_teeth 10,
                     ' rpm_value = 60 / 0.1 / 10 = 60.
-                    valor = dato / 115200.0#
+                    valor = dato / pic_clk
                     ' A reading of 0 has no period, so the last rpm stands.
                     rpm_value = 60 / valor / gear_teeth
                 End If
@@ -428,7 +428,7 @@ Partial Friend Class frmMain
                     init_medias()
 
                     If dibujar And ajustar Then
-                        If modo = 2 Or modo = 1 Then
+                        If modo = mode.FV Or modo = mode.FVP Then
                             CalcularEscalas()
                         End If
                     End If
@@ -460,7 +460,7 @@ Partial Friend Class frmMain
                                 ' The half of the turn (angle mod 2π above π) decides whether the
                                 ' point belongs to compression or extension. Only the checked
                                 ' halves are drawn.
-                                comp = (angulo Mod 6.28318530717958 > 3.14159265358979)
+                                comp = (angulo Mod (2 * pi) > pi)
                                 If (comp And optComp.Checked) Or (Not comp And optExt.Checked) Then
 
                                     ' The last tooth reuses the averages of tooth 0, which closes
@@ -510,7 +510,7 @@ Partial Friend Class frmMain
                         ox1 = maxPos * escalaX
                         oy1 = (test_spring_offset + test_spring_slope * maxPos) * escala_celula / coef_force
                         oy2 = (test_spring_offset - test_spring_slope * maxPos) * escala_celula / coef_force
-                        If dibujar And modo = 0 And chkSpring.Checked Then gr.DrawLine(pa, ox + ox1, oy - oy1, ox - ox1, oy - oy2)
+                        If dibujar And modo = mode.FP And chkSpring.Checked Then gr.DrawLine(pa, ox + ox1, oy - oy1, ox - ox1, oy - oy2)
                     End If
                     primer_conteo = False
 
@@ -692,7 +692,7 @@ Partial Friend Class frmMain
                     FileGet(1, canal(contador, z))
                 Next contador
                 z += 1
-            Loop While z <= 2
+            Loop While z <= maxCanales
 
             r.Cells("length").Value = test_length
 

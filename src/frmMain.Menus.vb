@@ -63,9 +63,9 @@ Partial Friend Class frmMain
     End Sub
     Private Sub redibujar()
         ' The spring option applies only to mode 0, and the width option only to modes 1 and 2.
-        chkSpring.Enabled = modo = 0
-        chkWidth.Enabled = modo = 2 Or modo = 1
-        chkAverage.Enabled = modo = 0 Or modo = 2 Or modo = 1
+        chkSpring.Enabled = modo = mode.FP
+        chkWidth.Enabled = modo = mode.FV Or modo = mode.FVP
+        chkAverage.Enabled = modo = mode.FP Or modo = mode.FV Or modo = mode.FVP
         DibujaCuadricula(Nothing, False, -1)
         DibujaCuadricula(Nothing, True, -1)
     End Sub
@@ -530,7 +530,7 @@ cancel_abrir:
 
 
         ' Clears the channel buffer to maxLength + 1 rows by 3 columns.
-        ReDim canal(maxLength, 2)
+        ReDim canal(maxLength, maxCanales)
         total_ensayos = 0
 
         ' Set while the rows are cleared so code that tests cargando treats the clear as loading.
@@ -575,7 +575,7 @@ cancel_abrir:
         'CALCULO DE ESCALAS***********************************
 
         'osciloscopio
-        If modo = 0 Then
+        If modo = mode.FP Then
             ' Floors on every maximum keep the divisions below from using zero. Example: ax = 600
             ' and MAX_POS = 0.3 give 2000 px per unit, which becomes 1800 after the 0.9 margin.
             If MAX_POS < 0.001 Then MAX_POS = 0.001
@@ -588,7 +588,7 @@ cancel_abrir:
         If MAX_SEC < 0.5 Then MAX_SEC = 0.5
 
         'force(SEC)
-        If modo = 3 Or modo = 4 Then
+        If modo = mode.FPT Or modo = mode.FVT Then
             ' In time modes 3 and 4 the X scale is pixels per second times zoom. Grid spacing is
             ' computed on the visible span MAX_SEC / zoom, so zooming in gives finer divisions.
             escalaX = ax / MAX_SEC * zoom
@@ -596,7 +596,7 @@ cancel_abrir:
         End If
 
         If MAX_SPEED < 0.1 Then MAX_SPEED = 0.1
-        If modo = 2 Or modo = 1 Then
+        If modo = mode.FV Or modo = mode.FVP Then
             escalaX = ax / MAX_SPEED
             saltoX = calcularSalto(MAX_SPEED)
             If grd.Rows.Count > 0 And ajustar Then
@@ -624,13 +624,13 @@ cancel_abrir:
         escala_temp = ay / MAX_TEMP * 0.9
         salto_temp = calcularSalto(MAX_TEMP)
 
-        If modo = 3 Then
+        If modo = mode.FPT Then
             If MAX_POS < 0.001 Then MAX_POS = 0.001
             escala_pos = ay / MAX_POS * 0.9
             salto_pos = calcularSalto(MAX_POS)
         End If
 
-        If modo = 4 Then
+        If modo = mode.FVT Then
             If MAX_SPEED < 0.001 Then MAX_SPEED = 0.001
             escala_pos = ay / MAX_SPEED * 0.9
             salto_pos = calcularSalto(MAX_SPEED)
@@ -643,7 +643,7 @@ cancel_abrir:
 
     Private Function hacer_media() As Boolean
         ' Averaging applies only to plots that are not against time (modes 0, 1 and 2).
-        hacer_media = average And modo <> 3 And modo <> 4
+        hacer_media = average And modo <> mode.FPT And modo <> mode.FVT
     End Function
 
 End Class

@@ -65,7 +65,7 @@ Partial Friend Class frmMain
 		SaveSetting("ShockAnalyzer", "scale", "max_speed", Str(Me.MAX_SPEED))
 		SaveSetting("ShockAnalyzer", "scale", "max_force", Str(Me.MAX_FORCE))
 		
-		For i = 0 To 2
+		For i = 0 To maxCanales
 			' Keys are "ch00_max" to "ch02_max" for channels 0 to 2, and likewise for _scale and
 			' _decs.
 			SaveSetting("ShockAnalyzer", "channels", "ch0" & i & "_max", Str(ch_max(i)))
@@ -171,7 +171,7 @@ Partial Friend Class frmMain
 				test_teeth = gear_teeth
 			End If
 			' Angle per tooth in radians. Example: 60 teeth gives 2π/60 ≈ 0.1047 (6°).
-			inc_ang = 2 * PI / test_teeth
+			inc_ang = 2 * pi / test_teeth
 			multi_test = .Cells("multi").Value
 		End With
 		
@@ -469,7 +469,7 @@ comm_err:
 			pos = 1
 			' Outside modo 4, pos restarts at 0 and reaches 1 on the next sample. In modo 4 this
 			' sample is already tooth 1.
-			If modo <> 4 Then
+			If modo <> mode.FVT Then
 				pos = 0
 			End If
 		Else
@@ -526,11 +526,11 @@ comm_err:
 		'comprobamos si es necesario hacer la media durante un ensayo
 		If Not hacer_media Then comprobar_limites(primero)
 		' inversion de cable comp=1 ext = 0
-		Dim comp As Boolean = angulo_compensado Mod (2 * PI) > PI
+		Dim comp As Boolean = angulo_compensado Mod (2 * pi) > pi
 		comp = comp And optComp.Checked Or Not comp And optExt.Checked
 		
 		' convierte la posición del sistema x y en pixeles
-		Dim valor_grafico As Double = IIf(modo = 3, position, speed) * escala_pos
+		Dim valor_grafico As Double = IIf(modo = mode.FPT, position, speed) * escala_pos
 		
 		' tmp_pos and the sums below are indexed 1..test_teeth; the bound keeps a turn with extra
 		' teeth inside the arrays sized in init_medias.
@@ -575,13 +575,13 @@ comm_err:
 		' modo=2 --> valorX = speed
 		' modo=3 y 4 valorX = es el instante de tiempo
 		Select Case modo
-			Case 3, 4
+			Case mode.FPT, mode.FVT
 				valorX = tiempo
-			Case 0
+			Case mode.FP
 				valorX = position
-			Case 2
+			Case mode.FV
 				valorX = speed
-			Case 1
+			Case mode.FVP
 				valorX = Math.Abs(speed)
 		End Select
 	End Sub
@@ -608,19 +608,19 @@ comm_err:
 		Dim ppy_temp As Integer
 		Dim ppy, ppy_pos As Integer
 		
-		comp = angulo_compensado Mod (2 * PI) > PI
+		comp = angulo_compensado Mod (2 * pi) > pi
 		comp = comp And optComp.Checked Or Not comp And optExt.Checked
 		
 		ppx = valorX * escalaX + ox
 		' Screen y grows downward, so values are subtracted from the origin oy.
 		ppy = oy - force * escala_celula
-		ppy_pos = oy - IIf(modo = 3, position, speed) * escala_pos
+		ppy_pos = oy - IIf(modo = mode.FPT, position, speed) * escala_pos
 		
 		ppy_temp = oy - temp * escala_temp
 		
 		If Not primero Then
 			' The position/speed trace is drawn only in the time modes 3 and 4.
-			If modo = 3 Or modo = 4 Then
+			If modo = mode.FPT Or modo = mode.FVT Then
 				
 				If comp Then gr.DrawLine(pa, ppx_ant, ppy_pos_ant, ppx, ppy_pos)
 				If ver_puntos <> 0 Then
@@ -713,13 +713,13 @@ comm_err:
 	Private Sub optX_Click()
 		If Not Me.Visible Then Exit Sub
 		' modo holds the type of X axe
-		If Me.optX_FP.Checked = True Then modo = 0
-		If Me.optX_FPT.Checked = True Then modo = 3
-		If Me.optX_FV.Checked = True Then modo = 2
-		If Me.optX_FVP.Checked = True Then modo = 1
-		If Me.optX_FVT.Checked = True Then modo = 4
+		If Me.optX_FP.Checked = True Then modo = mode.FP
+		If Me.optX_FPT.Checked = True Then modo = mode.FPT
+		If Me.optX_FV.Checked = True Then modo = mode.FV
+		If Me.optX_FVP.Checked = True Then modo = mode.FVP
+		If Me.optX_FVT.Checked = True Then modo = mode.FVT
 		' This only enables the two options; it never disables them.
-		If modo <> 0 And modo <> 3 Then
+		If modo <> mode.FP And modo <> mode.FPT Then
 			Me.optComp.Enabled = True
 			Me.optExt.Enabled = True
 		End If

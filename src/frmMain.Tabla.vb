@@ -266,7 +266,7 @@ Partial Friend Class frmMain
         lastaj = ajustar
         ' Averaging and width fitting are forced on, in a plot against speed, for this redraw,
         ' because the averaged arrays are read right after it.
-        modo = 2
+        modo = mode.FV
         average = True
         ajustar = True
         RedibujarGraficas(Nothing, Nothing, False, num_ensayo)
