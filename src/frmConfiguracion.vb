@@ -133,15 +133,11 @@ Friend Class frmConfiguracion
     End Sub
 	
     Private Sub frmConfiguracion_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
-        If KeyCode = Keys.Escape Then Me.Close()
+        If eventArgs.KeyCode = Keys.Escape Then Me.Close()
         ' Enter moves focus to the next control, the same as Tab.
-        If KeyCode = Keys.Enter Then SendKeys.Send(vbTab)
+        If eventArgs.KeyCode = Keys.Enter Then SendKeys.Send(vbTab)
     End Sub
     Private Sub pestaña_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles pestaña.SelectedIndexChanged
-        Static sSequence As Short = pestaña.SelectedIndex
-
         ' Load changes the tab while the form is still hidden, so the grid is built on a later tab
         ' change, and only once.
         If Not Visible Then Exit Sub
@@ -168,7 +164,6 @@ Friend Class frmConfiguracion
             Next i
 
         End If
-        sSequence = pestaña.SelectedIndex
     End Sub
 	Private Sub txtMaxLength_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtMaxLength.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
@@ -233,7 +228,6 @@ Friend Class frmConfiguracion
         c.Style.BackColor = dlg.Color
         c.Selected = False
         cmdGrabarColor.Enabled = True
-        dlg = Nothing
 
     End Sub
 	
@@ -289,7 +283,7 @@ Friend Class frmConfiguracion
     Private Sub txtThickness_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtThickness.Validated
         ' The line thickness is kept at 1 or more.
         If Val(txtThickness.Text) < 1 Then
-            txtThickness.Text = CStr(1)
+            txtThickness.Text = "1"
         End If
     End Sub
 

@@ -189,13 +189,9 @@ Friend Class frmData
     End Sub
 
     Private Sub txtTestName_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtTestName.Validating
-        Dim Cancel As Boolean = eventArgs.Cancel
-        eventArgs.Cancel = Cancel
     End Sub
 
     Private Sub txtComment_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtComment.Validating
-        Dim Cancel As Boolean = eventArgs.Cancel
-        eventArgs.Cancel = Cancel
     End Sub
 
     Private Sub cmbPosition_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbPosition.SelectedIndexChanged
@@ -204,20 +200,17 @@ Friend Class frmData
     End Sub
 
     Private Sub frmData_KeyDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
-        Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
-
-        If KeyCode = System.Windows.Forms.Keys.Escape Then
+        If eventArgs.KeyCode = System.Windows.Forms.Keys.Escape Then
             Me.Close()
         End If
         ' F5 starts the test, the same as cmdEmpezar. KeyPreview lets the form see the key before
         ' the focused control.
-        If KeyCode = Keys.F5 Then
+        If eventArgs.KeyCode = Keys.F5 Then
             cmdEmpezar_Click(cmdEmpezar, New System.EventArgs())
         End If
 
         ' Enter moves focus to the next control.
-        If KeyCode = Keys.Enter Then
+        If eventArgs.KeyCode = Keys.Enter Then
             System.Windows.Forms.SendKeys.Send(vbTab)
         End If
     End Sub
@@ -322,7 +315,7 @@ Friend Class frmData
             txtRPM.Text = redondeo(ActualizarFrecuencia(Val(txtSpeed.Text), test_stroke), 1)
         Else
 
-            txtRPM.Text = (0)
+            txtRPM.Text = 0
             ActualizarFrecuencia(0, 1)
         End If
 

@@ -8,11 +8,9 @@ Friend Class frmImpresora
 	Dim LeftCol1, LeftCol2 As Integer
 	
 	Private page As Integer
-	Private antx, anty As Single
 	
 	Private gr As System.Drawing.Graphics
 	Private currentY As Integer
-	Private picTMP As System.Drawing.Bitmap
 	Private derecho As Boolean
 	
 	Private PrinterHeight As Integer
@@ -65,7 +63,7 @@ Friend Class frmImpresora
         oldAverage = average
         oldAjustar = ajustar
 
-        If Report_Type = 0 Then
+        If report_type = 0 Then
             Report_Type_Screenshot()
         Else
             frmMain.Reset_Zoom()
@@ -151,9 +149,7 @@ Friend Class frmImpresora
         Dim fuente As System.Drawing.Font
         fuente = New Font("Times", 10, FontStyle.Bold)
 
-        Dim f1 As String = str_force
-
-        gr.DrawString(f1, fuente, Brushes.Black, LeftCol1, currentY)
+        gr.DrawString(str_force, fuente, Brushes.Black, LeftCol1, currentY)
         ' Far alignment at LeftCol1 + image width puts the title flush with the graph's right
         ' edge.
         gr.DrawString("Force vs Displacement", fuente, Brushes.Black, LeftCol1 + imagen2.Width, currentY, frmt)
@@ -172,7 +168,7 @@ Friend Class frmImpresora
         currentY += salto_linea * 2
         frmt.Alignment = StringAlignment.Far
 
-        gr.DrawString(f1, fuente, Brushes.Black, LeftCol1, currentY)
+        gr.DrawString(str_force, fuente, Brushes.Black, LeftCol1, currentY)
         gr.DrawString("Force vs Speed", fuente, Brushes.Black, LeftCol1 + imagen2.Width, currentY, frmt)
 
         currentY += salto_linea
@@ -358,11 +354,11 @@ Friend Class frmImpresora
             gr.DrawString(parse(speed, ";"), fuente, Brushes.Black, LeftCol2 - start_x2 * 2, currentY, frmt)
             ' The box for a value right-aligned at x spans x - 70 to x. Here that is LeftCol2 -
             ' 230 to LeftCol2 - 160, which frames the speed drawn just above.
-            Call gr.DrawRectangle(pen, LeftCol2 - start_x2 * 3 + (10), currentY, start_x2 - (10), salto)
+            Call gr.DrawRectangle(pen, LeftCol2 - start_x2 * 3 + 10, currentY, start_x2 - 10, salto)
             gr.DrawString(parse(force_comp, ";"), fuente, Brushes.Black, LeftCol2 - start_x2, currentY, frmt)
-            Call gr.DrawRectangle(pen, LeftCol2 - start_x2 * 2 + (10), currentY, start_x2 - (10), salto)
+            Call gr.DrawRectangle(pen, LeftCol2 - start_x2 * 2 + 10, currentY, start_x2 - 10, salto)
             gr.DrawString(parse(force_ten, ";"), fuente, Brushes.Black, LeftCol2, currentY, frmt)
-            Call gr.DrawRectangle(pen, LeftCol2 - start_x2 + (10), currentY, start_x2 - (10), salto)
+            Call gr.DrawRectangle(pen, LeftCol2 - start_x2 + 10, currentY, start_x2 - 10, salto)
             parse(multi, ";")
             currentY += salto
         Loop While InStr(multi, ";")
@@ -372,8 +368,6 @@ Friend Class frmImpresora
         ' Both columns start at y = 90. Drawing continues below whichever column is taller.
         If (currentY < currentY_old) Then
             currentY = currentY_old
-        Else
-            currentY_old = currentY
         End If
 
     End Sub

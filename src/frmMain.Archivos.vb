@@ -43,7 +43,7 @@ Partial Friend Class frmMain
     ''' </summary>
     Sub GuardarEnsayo_MULTI()
 
-        Dim i, j As Short, m As Integer, r As System.Windows.Forms.DataGridViewRow, x, y, t As Short, ruta As String
+        Dim i As Short, r As System.Windows.Forms.DataGridViewRow, x, t As Short, ruta As String
         ' With no tests there is no row or sample array to write.
         If total_ensayos = 0 Then Exit Sub
         ' The ensayos index is one above the grid row index, matching the order añadirEnsayo adds
@@ -77,7 +77,6 @@ Partial Friend Class frmMain
             r = grd.Rows(i)
             canal = ensayos(i + 1)
             x = 0
-            y = 0
             ' Three passes, x = 0, 1, 2, one per channel column of canal. This matches the
             ' "channels" value of 3 set in añadirEnsayo.
             Do
@@ -88,8 +87,7 @@ Partial Friend Class frmMain
                     FilePut(1, canal(t, x))
                 Next
                 x = x + 1
-                y = y + 1
-            Loop While y <= maxCanales
+            Loop While x <= maxCanales
         Next
         estado.Panels(2).Text = msg(80)
         FileClose(1)
@@ -102,7 +100,7 @@ L0: MsgBox(msg(66), MsgBoxStyle.Exclamation)
     ''' </summary>
     Sub GuardarEnsayo()
 
-        Dim i, j As Short, m As Integer, r As System.Windows.Forms.DataGridViewRow, x, y, t As Short, ruta As String
+        Dim r As System.Windows.Forms.DataGridViewRow, x, t As Short, ruta As String
         If total_ensayos = 0 Then Exit Sub
         canal = ensayos(num_ensayo + 1)
         ruta = CurDir()
@@ -123,15 +121,13 @@ L0: MsgBox(msg(66), MsgBoxStyle.Exclamation)
         FilePut(1, Cabecera)
         FilePut(1, "#")
         x = 0
-        y = 0
         Do
             test_length = r.Cells("length").Value
             For t = 0 To test_length - 1
                 FilePut(1, canal(t, x))
             Next
             x = x + 1
-            y = y + 1
-        Loop While y <= maxCanales
+        Loop While x <= maxCanales
         ' Clearing "changed" marks the row as saved.
         r.Cells("changed").Value = ""
         estado.Panels(2).Text = msg(80)
@@ -146,7 +142,6 @@ L0: MsgBox(msg(66), MsgBoxStyle.Exclamation)
     Private Function añadirEnsayo(ByRef nombre As String) As System.Windows.Forms.DataGridViewRow
 
         total_ensayos = total_ensayos + 1 'contador
-        Dim np As Short = total_ensayos
         ' num_ensayo becomes the new row's index. This assumes grid rows and total_ensayos stay in
         ' step.
         num_ensayo = total_ensayos - 1

@@ -401,8 +401,7 @@ Partial Friend Class frmMain
     End Sub
 
     Public Sub RedibujarGraficas(ByVal im As Image, ByVal gr As System.Drawing.Graphics, Optional ByVal dibujar As Boolean = True, Optional ByVal solo_ensayo_numero_ As Integer = -1)
-        Dim primer_conteo As Boolean, tmp As Double
-        tmp = VB.DateAndTime.Timer
+        Dim primer_conteo As Boolean
         Inicializar(dibujar)
         total_ensayos = grd.RowCount
         If total_ensayos = 0 Then OcultaCursor()

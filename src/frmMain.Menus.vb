@@ -182,14 +182,8 @@ Partial Friend Class frmMain
         ToolTip1.SetToolTip(optExt, msg(108))
     End Sub
     Private Sub frmMain_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        ' Cancel is stored as Short (False is 0, True is -1) and written back, so whatever was
-        ' already set is kept.
-        Dim Cancel As Short = eventArgs.Cancel
-
         SaveWindow(Me)
         GuardarINI()
-
-        eventArgs.Cancel = Cancel
     End Sub
     Private Sub frmMain_Closed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Closed
         Try
@@ -498,10 +492,8 @@ Partial Friend Class frmMain
     Public Sub mnImprimir_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnImprimir.Click
         Dim ff As New frmImpresora
         ff.imprimir()
-        ff = Nothing
     End Sub
     Public Sub mnAbrir_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnAbrir.Click
-        Dim s, f As String
         Dim dialogo As OpenFileDialog
 
         dialogo = New OpenFileDialog
@@ -543,7 +535,6 @@ cancel_abrir:
     Public Sub mnPreview_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnPreview.Click
         Dim ff As New frmImpresora
         ff.ShowDialog()
-        ff = Nothing
         redibujar()
     End Sub
     Public Sub mnSalir_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnSalir.Click

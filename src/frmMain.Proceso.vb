@@ -525,12 +525,6 @@ comm_err:
 		
 		'comprobamos si es necesario hacer la media durante un ensayo
 		If Not hacer_media Then comprobar_limites(primero)
-		' inversion de cable comp=1 ext = 0
-		Dim comp As Boolean = angulo_compensado Mod (2 * pi) > pi
-		comp = comp And optComp.Checked Or Not comp And optExt.Checked
-		
-		' convierte la posición del sistema x y en pixeles
-		Dim valor_grafico As Double = IIf(modo = mode.FPT, position, speed) * escala_pos
 		
 		' tmp_pos and the sums below are indexed 1..test_teeth; the bound keeps a turn with extra
 		' teeth inside the arrays sized in init_medias.
@@ -766,7 +760,6 @@ comm_err:
 		If m.Checked Then
 			p = index
 			AbrirPuerto(p)
-			index = p
 		Else
 			AbrirPuerto(0)
 		End If
@@ -777,8 +770,7 @@ comm_err:
 	'|  - Descripcion:  Borra el ensayo seleccionado al pulsar la tecla Supr.                    |
 	'|____________________________________________________________________________________________|
 	Private Sub grd_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-		Dim KeyCode As Short = e.KeyCode
-		Select Case KeyCode
+		Select Case e.KeyCode
 			Case System.Windows.Forms.Keys.Delete
 				mnBorrar_Click(mnBorrar, New System.EventArgs())
 		End Select

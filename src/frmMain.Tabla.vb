@@ -104,7 +104,6 @@ Partial Friend Class frmMain
         Else
             col.Visible = True
         End If
-        col = Nothing
     End Sub
 
     Private Sub grd_UserDeletedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles grd.UserDeletedRow
@@ -139,7 +138,6 @@ Partial Friend Class frmMain
         Else
             style.ForeColor = System.Drawing.Color.Black
         End If
-        style = Nothing
     End Sub
     Private Sub chkWidth_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWidth.CheckedChanged
         ajustar = chkWidth.Checked

@@ -54,7 +54,7 @@ Partial Friend Class frmMain
 	Dim salto_pos As Single
 	Dim salto_celula As Single
 	Dim salto_temp As Single
-	Dim escalaX, escala_min_X, escala_pos, escala_celula, escala_temp As Single
+	Dim escalaX, escala_pos, escala_celula, escala_temp As Single
 
     Dim ay, oy As Single 'origen de y
 	Dim pos As Long

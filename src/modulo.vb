@@ -303,7 +303,7 @@ Module modulo
         coef_temp = 1
         Select Case units
             Case 0 'Unidades en N, m/s y ºC
-                coef_force = 1 / (9.8 * 1000 / 1000)
+                coef_force = 1 / 9.8
                 str_force = "N"
                 str_temp = "ºC"
                 coef_temp = 1
@@ -328,8 +328,7 @@ Module modulo
                 str_temp = "ºF"
                 coef_temp = 9 / 5
                 offset_temp = 32
-                ' 254 / 10 is 25.4.
-                coef_speed = 254 / 10
+                coef_speed = 25.4
                 str_pos = "in"
                 str_speed = "in/s"
                 dec_speed = 2
