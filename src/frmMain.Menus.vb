@@ -379,9 +379,6 @@ Partial Friend Class frmMain
             'sin puerto de entrada comportamiento automático
         End If
 
-        '**********************************************************************
-        '** A1 **
-        '**********************************************************************
         If running = False Then
             'pasamos datos a controles para cuando vuelvan del formulario de extras
             With frmData.DefInstance
@@ -413,10 +410,6 @@ Partial Friend Class frmMain
 
             'mensaje indicando que esta corriendo
             estado.Panels(2).Text = msg(96)
-
-            '**********************************************************************
-            '** a2 **
-            '**********************************************************************
 
             If serie Then
                 'enviar cadena de inicio para iniciar ensayo en el arduino
@@ -456,9 +449,6 @@ Partial Friend Class frmMain
         End If
         running = False
 
-        '*********************************************************************
-        '** b3 **
-        '*********************************************************************
         If num_ensayo < 0 Then Exit Sub
         estado.Panels(2).Text = msg(51)
 

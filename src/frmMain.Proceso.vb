@@ -507,7 +507,7 @@ comm_err:
 		If angulo_incremento > 0 And Not primero Then
 			speed = -(pos_calculada - posicion_ant) / angulo_incremento / coef_speed
 			
-			' comprobar_limites may run again at 476 for the same sample; it only raises maxima,
+			' comprobar_limites may run again below for the same sample; it only raises maxima,
 			' so a repeat changes nothing.
 			If Not hacer_media Then comprobar_limites(primero)
 			
