@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.math
+Imports System.Math
 Imports System.IO.Stream
 Imports System.IO
 Imports System.Drawing
@@ -268,7 +268,7 @@ Partial Friend Class frmMain
 		If com.IsOpen Then com.Close()
 		
 		On Error GoTo comm_err
-		com.Open(p, 115200, 8, Rs232.DataParity.Parity_None, RS232.DataStopBit.StopBit_1, 32000)
+		com.Open(p, 115200, 8, Rs232.DataParity.Parity_None, Rs232.DataStopBit.StopBit_1, 32000)
 		
 		' Polling starts only once Open has not raised an error.
 		tmrReadCommPort.Enabled = True
