@@ -238,7 +238,8 @@ Partial Friend Class frmMain
 			.Cells.Item("Ften").ToolTipText = " " & Replace(cadena_maxforce & ";", ";", " " & str_force & vbNewLine)
 			.Cells.Item("Fcom").Value = cadena_minforce
 			.Cells.Item("Fcom").ToolTipText = " " & Replace(cadena_minforce & ";", ";", " " & str_force & vbNewLine)
-			.Cells.Item("Tmax").Value = redondeo(maxtemp * coef_temp + offset_temp, 1)
+			' maxtemp is in the chosen units already, less the 30 that proceso takes off in ºF.
+			.Cells.Item("Tmax").Value = redondeo(maxtemp + If(offset_temp > 0, 30, 0), 1)
 			.Cells.Item("length").Value = test_length
 			' Raw peak speeds as "max;min"; this is cleared at the start of a new run.
 			.Cells.Item("maximos").Value = maxSpeed & ";" & minSpeed

@@ -149,6 +149,15 @@ Public Class ArranqueTest
         Assert.AreEqual(0.5, ch_scale(2))
         Assert.AreEqual("Banco 2", dyno_name)
         Assert.AreEqual("english", idioma)
+        ' In ºF a test's Tmax is its highest reading converted once: 30 ºC is 86 ºF.
+        Abrir(f, "F1")
+        AlAbrirse("frmConfiguracion", Sub(c)
+                                          Dim cf As frmConfiguracion = c
+                                          cf._optUnidades_2.Checked = True
+                                          cf.cmdAceptar.PerformClick()
+                                      End Sub)
+        f.mnConfiguracion_Click(Nothing, EventArgs.Empty)
+        Assert.AreEqual(86, Val(f.grd("Tmax", 0).Value), 0.05)
     End Sub
 
     ' A colour edited in the colour grid is saved and read back.
