@@ -16,11 +16,14 @@ Module Program
     Const MaxDriveRpm As Double = 400      ' open-loop drive value 1023 means this rpm
     Const Stroke As Double = 0.05          ' crank stroke in metres
     Const CountsPerMs As Double = 20000    ' load-cell raw counts per m/s of piston speed
+    Const Accel As Double = 600            ' rpm a second the motor gains or loses at most
+    Const Slowest As Double = 0.9          ' slowing, a tooth's speed is at least this part of the last one's
+    Const MinRpm As Double = 20            ' slowing to 0, the crank stops below this rpm
 
     ReadOnly gate As New Object()
     ' Set by the reader thread, read by the sender loop, always under gate.
     Dim runMode As Boolean
-    Dim rpm As Double
+    Dim rpm As Double, target As Double, toothRpm As Double
     Dim teeth As Integer = 120
     Dim kp As Integer = 3, ki As Integer = 2, offset As Integer = 0, zero As Integer = 0
     Dim reportWanted As Boolean
@@ -60,6 +63,17 @@ Module Program
                     AddSetting(out, "X", teeth)
                 End If
 
+                ' The crank's speed moves toward the speed it is sent, as a motor's does. The program
+                ' takes a tooth read 1.5 times slower than the last one it kept for the missing
+                ' tooth, and compares the tooth after that one with the tooth before it, so while
+                ' slowing, two teeth in a row keep more than 1 / 1.5 of the speed: 0.9 * 0.9 = 0.81.
+                If rpm < target Then
+                    rpm = Math.Min(target, rpm + Accel * dt)
+                Else
+                    rpm = Math.Max(target, Math.Max(rpm - Accel * dt, toothRpm * Slowest))
+                    If target = 0 And rpm < MinRpm Then rpm = 0
+                End If
+
                 If runMode And rpm > 0 Then
                     ' Teeth passing the pickup in this tick at the current speed.
                     teethDue += rpm / 60 * teeth * dt
@@ -81,12 +95,14 @@ Module Program
                         AddSample(out, 1, CInt(Clip(force + staticLoad, -32768, 32767)))
                         AddSample(out, 0, CInt(Clip(count * If(gap, 2, 1), 1, 65535)))
                         gap = False
+                        toothRpm = rpm
                         toothCount += 1
                         temperature = Math.Min(temperature + 0.0002, 80)
                         If toothCount Mod 50 = 0 Then AddSample(out, 2, CInt(temperature))
                     Next
                 Else
                     teethDue = 0
+                    toothRpm = 0
                     If runMode And now - lastIdle >= 0.05 Then
                         lastIdle = now
                         AddSample(out, 1, CInt(Clip(staticLoad, -32768, 32767)))
@@ -136,6 +152,8 @@ Module Program
                     ElseIf b = Asc("S") Then
                         runMode = False
                         rpm = 0
+                        target = 0
+                        toothRpm = 0
                     ElseIf b = Asc("&") Then
                         reportWanted = True
                     ElseIf b = Asc("X") Then
@@ -148,8 +166,8 @@ Module Program
 
     Sub SetValue(key As Char, value As Integer)
         Select Case key
-            Case "R"c : rpm = value
-            Case "O"c : rpm = value / 1023 * MaxDriveRpm
+            Case "R"c : target = value
+            Case "O"c : target = value / 1023 * MaxDriveRpm
             Case "P"c : kp = value
             Case "I"c : ki = value
             Case "T"c : offset = value
