@@ -17,7 +17,7 @@ Module Program
     Const Stroke As Double = 0.05          ' crank stroke in metres
     Const CountsPerMs As Double = 20000    ' load-cell raw counts per m/s of piston speed
     Const Accel As Double = 600            ' rpm a second the motor gains or loses at most
-    Const Slowest As Double = 0.9          ' slowing, a tooth's speed is at least this part of the last one's
+    Const Slowest As Double = 0.9          ' a tooth's speed is at least this part of the last one's, and at most its inverse
     Const MinRpm As Double = 20            ' slowing to 0, the crank stops below this rpm
 
     ReadOnly gate As New Object()
@@ -63,16 +63,16 @@ Module Program
                     AddSetting(out, "X", teeth)
                 End If
 
-                ' The crank's speed moves toward the speed it is sent, as a motor's does. The program
-                ' takes a tooth read 1.5 times slower than the last one it kept for the missing
-                ' tooth, and compares the tooth after that one with the tooth before it, so while
-                ' slowing, two teeth in a row keep more than 1 / 1.5 of the speed: 0.9 * 0.9 = 0.81.
-                If rpm < target Then
-                    rpm = Math.Min(target, rpm + Accel * dt)
-                Else
-                    rpm = Math.Max(target, Math.Max(rpm - Accel * dt, toothRpm * Slowest))
-                    If target = 0 And rpm < MinRpm Then rpm = 0
-                End If
+                ' The crank's speed moves toward the speed it is sent, as a motor's does: by Accel rpm
+                ' a second at most, and while teeth pass, each one keeps between Slowest and
+                ' 1 / Slowest of the last one's speed. The program takes a tooth read 1.5 times
+                ' slower than the last one it kept for the missing tooth, and compares the tooth
+                ' after that one with the tooth before it: 0.9 * 0.9 = 0.81 stays above 1 / 1.5, and
+                ' the missing tooth, read at half the speed, below it. Slowing to 0, the crank stops
+                ' below MinRpm.
+                rpm = Math.Max(rpm - Accel * dt, Math.Min(rpm + Accel * dt, target))
+                If toothRpm > 0 Then rpm = Math.Max(toothRpm * Slowest, Math.Min(toothRpm / Slowest, rpm))
+                If target = 0 And rpm < MinRpm Then rpm = 0
 
                 If runMode And rpm > 0 Then
                     ' Teeth passing the pickup in this tick at the current speed.
